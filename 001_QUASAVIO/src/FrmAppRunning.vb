@@ -1,0 +1,55 @@
+Option Explicit On
+Option Strict On
+Option Compare Binary
+
+Public Class FrmAppRunning
+
+    Private Sub FrmAppRunning_Load(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.Load
+        WaitForProcessToClose()
+    End Sub
+    Private Sub WaitForProcessToClose()
+        Dim processThread As New System.Threading.Thread(New System.Threading.ThreadStart(AddressOf WaitForProcessToClose_Threaded))
+        With processThread
+            ' A background thread doesn't keep the application alive if it exits mid-wait.
+            .IsBackground = True
+            .Priority = System.Threading.ThreadPriority.BelowNormal
+            .Name = "WaitForProcessToClose_Threaded"
+            .Start()
+        End With
+    End Sub
+    Private Delegate Sub del_WaitForProcessToClose_Callback(ByVal Success As Boolean)
+    Private Sub WaitForProcessToClose_Threaded()
+        Dim success As Boolean = False
+        Try
+            Dim aProcessList() As System.Diagnostics.Process
+            aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+            ' Stops early if the form is disposed, leaving success False.
+            Do While aProcessList.Length <> 0 AndAlso Me.IsDisposed = False
+                Threading.Thread.Sleep(1000)
+                aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+            Loop
+            success = aProcessList.Length = 0
+        Catch ex As Exception
+        Finally
+            'free up the form here
+            Dim RealCosm_Callback As New del_WaitForProcessToClose_Callback(AddressOf WaitForProcessToClose_Callback)
+            ' Invoke runs the callback on the UI thread; it is skipped once the form is disposed,
+            ' because Invoke needs a live window handle.
+            If Not Me.IsDisposed Then
+                Me.Invoke(RealCosm_Callback, success)
+            End If
+        End Try
+    End Sub
+    Private Sub WaitForProcessToClose_Callback(ByVal Success As Boolean)
+        ' Only a confirmed exit yields OK; errors or early closing don't.
+        If Success Then Me.DialogResult = Windows.Forms.DialogResult.OK
+        Me.Close()
+    End Sub
+
+    Friend Shared Function IsProcessRunning() As Boolean
+        Dim aProcessList() As System.Diagnostics.Process
+        aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+        Return (aProcessList.Length > 0)
+    End Function
+
+End Class

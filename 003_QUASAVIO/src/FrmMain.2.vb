@@ -1,0 +1,29 @@
+Imports AudioSoundEditor
+Imports Infragistics.Win.UltraWinGrid
+
+
+Imports AudioSoundEditor.AudioSoundEditor.CSBassClassV3
+Imports QUASAVIO.Objects.Functions_Time
+
+Imports QUASAVIO.Objects.UserControls.QUASAVIOProgressBar
+Imports QUASAVIO.Objects.UserControls
+
+Imports QUASAVIO.Objects.Enumerations.Playlist
+Imports QUASAVIO.Objects.UserControls.QUASAVIOPictureOver
+
+Imports QUASAVIO.Objects.Enumerations
+Imports System.Math
+
+Partial Public Class FrmMain
+    Inherits System.Windows.Forms.Form
+
+    ''' <summary>
+    ''' Declared Public, unlike the other controls, so it is reachable from outside this assembly.
+    ''' Narrowing it to Friend would break any such caller.
+    ''' </summary>
+    Public WithEvents Pic_WaveForm As System.Windows.Forms.PictureBox
+
+#Region "Audio Sound Editor Component"
+#End Region
+
+End Class
