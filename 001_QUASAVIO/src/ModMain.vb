@@ -303,6 +303,8 @@ Module ModMain
             Dim sAppPath As String = ApplicationDirectory()
             sAppPath += IIf(Right(sAppPath, 1) <> "\", "\", "")
             sAppPath += m_cMainAppname
+            ' Mono finds the program's assemblies beside it only when the path uses its own separator.
+            sAppPath = sAppPath.Replace("\", IO.Path.DirectorySeparatorChar)
             LogToFile("Path: " & sAppPath)
 
             Dim oStartInfo As New ProcessStartInfo(sAppPath)

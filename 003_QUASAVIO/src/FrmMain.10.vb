@@ -35,7 +35,7 @@ Partial Public Class FrmMain
             ' With the Prompt setting, Yes removes the entry from the list and No deletes the
             ' file. Cancel or closing the dialog leaves everything as it is. The choice applies to
             ' this call only and the saved setting is not changed.
-            If eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.Prompt Then
+            If eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.PromptForAnswer Then
                 Args = New MsgboxArgs
                 With Args
                     .ButtonCaptions.YesCaption = "Remove from List"
@@ -50,16 +50,16 @@ Partial Public Class FrmMain
                 Report = QUASAVIO.Objects.UserControls.Msgbox.Core.ShowDialog(Args)
                 Select Case Report.Button
                     Case QUASAVIO.Objects.UserControls.Msgbox.Core.eDialogResult.Yes
-                        eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.DeleteFromList
+                        eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.RemoveFromList
                     Case QUASAVIO.Objects.UserControls.Msgbox.Core.eDialogResult.No
-                        eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.Delete
+                        eRecordItemsDeletedAction = QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.DeleteFile
                     Case Else
                         Exit Sub
                 End Select
             End If
 
             Select Case eRecordItemsDeletedAction
-                Case QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.DeleteFromList
+                Case QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.RemoveFromList
                     ' In both branches the loaded sound is closed and the playback panel and
                     ' details tab hidden before the row goes. For file deletion this closing
                     ' happens before DeleteFile.
@@ -71,7 +71,7 @@ Partial Public Class FrmMain
                     Row.Delete(False)
                     RecentlyRecorded.Update()
 
-                Case QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.Delete
+                Case QUASAVIO.Objects.MySettings.SavedSettings.eRecordItemsDeletedAction.DeleteFile
                     AuDjStudio.CloseSound(0)
                     Panel_Playback.Visible = False
                     Tab_FileDetails.Tab.Visible = False

@@ -94,7 +94,7 @@ Partial Public Class FrmMain
             ' when the call throws.
             m_bSaveGainValueToSettings = True
             Select Case SharedElements.Objects.MySettings.GainAdjustmentTarget
-                Case Enums.eGainAdjustmentTarget.HardwareAndSoftware
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareFirst
                     If m_bHardwareVolumeIsActive Then
                         Track_HardwareGain.Value = value
                     Else
@@ -103,7 +103,7 @@ Partial Public Class FrmMain
                         ' PresetGain_MatchVolume halves it again to find the preset.
                         Track_SoftwareGain.Value = value * 2
                     End If
-                Case Enums.eGainAdjustmentTarget.HardwareOnly
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareOnly
                     If m_bHardwareVolumeIsActive Then
                         Track_HardwareGain.Value = value
                     Else
@@ -111,10 +111,10 @@ Partial Public Class FrmMain
                         ' rather than through RaiseQuickError.
                         Throw New Core.CoreException("Hardware gain is not supported by this soundcard")
                     End If
-                Case Enums.eGainAdjustmentTarget.SoftwareOnly
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.SoftwareOnly
                     Track_SoftwareGain.Value = value * 2
                 ' No trackbar is changed for this target.
-                Case Enums.eGainAdjustmentTarget.NoGainAdjustment
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.NoGainAdjustment
             End Select
         Catch ex As Core.CoreException
             Msgbox.Core.ShowDialog(ex.Message, , , "Unsupported")
@@ -128,7 +128,7 @@ Partial Public Class FrmMain
         Try
             Dim iVol As Integer
             Select Case SharedElements.Objects.MySettings.GainAdjustmentTarget
-                Case Enums.eGainAdjustmentTarget.HardwareAndSoftware
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareFirst
                     If m_bHardwareVolumeIsActive Then
                         iVol = Track_HardwareGain.Value
                     Else
@@ -137,15 +137,15 @@ Partial Public Class FrmMain
                         ' sit next to.
                         iVol = CInt(Track_SoftwareGain.Value / 2)
                     End If
-                Case Enums.eGainAdjustmentTarget.HardwareOnly
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareOnly
                     If m_bHardwareVolumeIsActive Then
                         iVol = Track_HardwareGain.Value
                     Else
                         iVol = -1
                     End If
-                Case Enums.eGainAdjustmentTarget.SoftwareOnly
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.SoftwareOnly
                     iVol = CInt(Track_SoftwareGain.Value / 2)
-                Case Enums.eGainAdjustmentTarget.NoGainAdjustment
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.NoGainAdjustment
             End Select
             Dim oBtn As UltraButton = Nothing
             With SharedElements.Objects.MySettings

@@ -360,7 +360,7 @@ Partial Public Class FrmMain
                 If m_iSilenceDetectionDuration < 0 Then m_iSilenceDetectionDuration = 0
                 LogToFile("")
                 LogToFile("   Sound detected: " & m_iSilenceDetectionDuration)
-                PublicUpdMessage("Silence detection was activated at " & AURecorder.GetFormattedTime(m_iSilenceDetectionDuration), UpdateUserItem.eUpdateUserType.User, UpdateUserItem.eAction.Informational)
+                PublicUpdMessage("Silence detection was activated at " & AURecorder.GetFormattedTime(m_iSilenceDetectionDuration), UpdateUserItem.eUpdateUserType.Normal, UpdateUserItem.eAction.NoAction)
 
             ElseIf m_iSilenceDetectionDurationEnding = eSilenceDetectionDuration.SilenceEnabled_SoundDetected Then
                 ' End offset = elapsed recording minus detection delay plus the kept tail. Only
@@ -372,8 +372,8 @@ Partial Public Class FrmMain
 
                 LogToFile("")
                 LogToFile("   Silence detected: " & m_iSilenceDetectionDurationEnding)
-                PublicUpdMessage("Silence detection stopped the recording at " & AURecorder.GetFormattedTime(m_iSilenceDetectionDurationEnding), UpdateUserItem.eUpdateUserType.User, UpdateUserItem.eAction.Informational)
-                StopRecording(True, StopRecordingArgs.GetArgs(StopRecordingArgs.eSourceOfStop.SilentDetection))
+                PublicUpdMessage("Silence detection stopped the recording at " & AURecorder.GetFormattedTime(m_iSilenceDetectionDurationEnding), UpdateUserItem.eUpdateUserType.Normal, UpdateUserItem.eAction.NoAction)
+                StopRecording(True, StopRecordingArgs.GetArgs(StopRecordingArgs.eSourceOfStop.SilenceDetected))
             End If
 
         Catch ex As Exception
@@ -399,8 +399,8 @@ Partial Public Class FrmMain
 
         '   Determining the path
         Dim Path As String
-        Path = ApplicationDirectory(eAppPathType.Skins)
-        Path += IIf(Right(Path, 1) <> "\", "\", String.Empty)
+        Path = ApplicationDirectory(eAppPathType.SkinFolder)
+        Path += IIf(Strings.Right(Path, 1) <> "\", "\", String.Empty)
 
         ' Zipped skins are unpacked before the folder check, so a skin that exists only as a .zip
         ' can still be found.
@@ -420,9 +420,9 @@ Partial Public Class FrmMain
 
             Dim sLayoutPath As String
             sLayoutPath = oDirInfo.FullName
-            sLayoutPath += IIf(Right(sLayoutPath, 1) <> "\", "\", "")
+            sLayoutPath += IIf(Strings.Right(sLayoutPath, 1) <> "\", "\", "")
             sLayoutPath &= "Layout"
-            sLayoutPath += IIf(Right(sLayoutPath, 1) <> "\", "\", "")
+            sLayoutPath += IIf(Strings.Right(sLayoutPath, 1) <> "\", "\", "")
             sLayoutPath &= CurrentSkin.InfrLayoutName
 
             Dim oFile = New FileInfo(sLayoutPath)
@@ -443,11 +443,18 @@ Partial Public Class FrmMain
     End Sub
 
     ''' <summary>
+    ''' Loads the skin's style library (Layout\<InfrLayoutName>) into the controls' styling.
+    ''' </summary>
+    Private Sub ApplyInfragisticsStyleLibrary(ByVal Path As String)
+        Infragistics.Win.AppStyling.StyleManager.Load(Path)
+    End Sub
+
+    ''' <summary>
     ''' An archive is skipped when a folder with its base name already exists, so each zip is
     ''' unpacked only once. It is extracted into the skins root itself.
     ''' </summary>
     Private Sub UnpackZipSkins(ByVal Path As String)
-        Path += IIf(Right(Path, 1) <> "\", "\", "")
+        Path += IIf(Strings.Right(Path, 1) <> "\", "\", "")
         Dim dir As New DirectoryInfo(Path)
         ' A missing skins folder is not an error here. ApplySkinOnLoad reports it when no skin
         ' folder can be found.
@@ -457,7 +464,7 @@ Partial Public Class FrmMain
         Dim spath As String
         For Each it As FileInfo In oFiles
             spath = Path & System.IO.Path.GetFileNameWithoutExtension(it.Name)
-            spath += IIf(Right(spath, 1) <> "\", "\", String.Empty)
+            spath += IIf(Strings.Right(spath, 1) <> "\", "\", String.Empty)
             If Directory.Exists(spath) = False Then
                 UnZipFiles(it.FullName, Path)
             End If

@@ -59,15 +59,9 @@ Partial Public Class FrmMain
     End Enum
 
     Private Delegate Sub del_BeginInitPlayback_Callback(ByVal success As Boolean)
-    Private Delegate Sub del_ConvertWAVIntoOutputTypes_Completed(ByVal success As Boolean, ByVal LastRecordedItem As RecordedJobQueItem)
-    Private Delegate Sub del_LoadItemAndMakeVisible_IsLoadingTrack(ByVal Child As RecordedItem, ByVal IsLoading As Boolean, ByVal MakeTabVisible As Boolean)
     Private Delegate Sub del_LoadWaveform_Callback(ByVal success As Boolean)
-    Private Delegate Sub del_SelectedRowInRecordedGrid(ByVal Child As RecordedItem, ByVal Row As UltraGridRow)
     Private Delegate Sub del_TestVolumeControl_Completed(ByVal DeviceID As Integer, ByVal ChannelID As Integer, ByVal Failures As Integer, ByVal OriginalVolume As Integer)
     Private Delegate Sub del_WaveForm_SaveAs_Threaded(ByVal success As Boolean, ByVal Child As RecordedItem)
-    Private Delegate Sub del_Waveform_ApplyVolumeFadeIn_Callback(ByVal success As Boolean)
-    Private Delegate Sub del_Waveform_ApplyVolumeFadeOut_Callback(ByVal success As Boolean)
-    Private Delegate Sub del_Waveform_DelSelection_Callback(ByVal success As Boolean)
     Private Delegate Sub del_Waveform_Normalize_Callback(ByVal success As Boolean)
 
 #Region "Updates Initialisation"
@@ -125,7 +119,7 @@ Partial Public Class FrmMain
                 Select Case oUpdate.UpdateUserType
                     Case UpdateUserItem.eUpdateUserType.Normal
                         oIcon = Pic_Updates_Normal.Image
-                    Case UpdateUserItem.eUpdateUserType.Info
+                    Case UpdateUserItem.eUpdateUserType.Information
                         oIcon = Pic_Updates_Info.Image
                     Case UpdateUserItem.eUpdateUserType.Warning
                         oIcon = Pic_Updates_Warning.Image
@@ -192,7 +186,7 @@ Partial Public Class FrmMain
         For Each adapter In NetworkInterface.GetAllNetworkInterfaces()
             If Not adapter Is Nothing Then
                 uniqid = adapter.Id
-                uniqid = StripSpecialCharacters(uniqid, eStripSpecialCharacters.AlphaNumericOnly, Nothing)
+                uniqid = StripSpecialCharacters(uniqid, eStripSpecialCharacters.LettersAndNumbers, Nothing)
                 Return uniqid
             End If
 
@@ -250,7 +244,7 @@ Partial Public Class FrmMain
                         LogToFile("Version Directory Exists - Deleting")
                         Directory.Delete(oDir.FullName, True)
                     End If
-                    CreateDirectory(cNewVersionPath)
+                    Objects.SharedElements.Methods.CreateDirectory(cNewVersionPath)
                     LogToFile("Unzipping new version: " & cNewVersionPath)
                     UnZipFiles(cLocalFile, cNewVersionPath)
                     InstallVersion(cNewVersionPath, ApplicationDirectory)
@@ -259,7 +253,7 @@ Partial Public Class FrmMain
             End If
 
         Catch ex As System.Net.WebException
-            PublicUpdMessage("Checking for a new version failed - Firewall?", UpdateUserItem.eUpdateUserType.Warning, UpdateUserItem.eAction.None)
+            PublicUpdMessage("Checking for a new version failed - Firewall?", UpdateUserItem.eUpdateUserType.Warning, UpdateUserItem.eAction.NoAction)
             RaiseQuickError(ex)
         Catch ex As Exception
             RaiseQuickError(ex)
@@ -333,7 +327,7 @@ Partial Public Class FrmMain
                         LogToFile("Version Directory Exists - Deleting")
                         Directory.Delete(oDir.FullName, True)
                     End If
-                    CreateDirectory(cNewVersionPath)
+                    Objects.SharedElements.Methods.CreateDirectory(cNewVersionPath)
                     LogToFile("Unzipping new version: " & cNewVersionPath)
                     UnZipFiles(cLocalFile, cNewVersionPath)
                     InstallVersion(cNewVersionPath, ApplicationDirectory)
@@ -353,7 +347,7 @@ Partial Public Class FrmMain
 
         DestPath &= IIf(Strings.Right(DestPath, 1) = "\", "", "\")
 
-        CreateDirectory(DestPath)
+        Objects.SharedElements.Methods.CreateDirectory(DestPath)
 
         For Each oFile In oSourceDir.GetFiles("*.*")
             If UCase(oFile.Name) = UCase(m_cPreAppFilename) Then

@@ -24,7 +24,7 @@ Partial Public Class FrmMain
             CheckForNewVersion()
             ' The success message appears only when m_sNewVersion is non-empty after the check.
             If m_sNewVersion <> String.Empty Then
-                PublicUpdMessage("Updated to version " & m_sNewVersion & " successfully!", Objects.Updates.UpdateUserItem.eUpdateUserType.Success, Objects.Updates.UpdateUserItem.eAction.None)
+                PublicUpdMessage("Updated to version " & m_sNewVersion & " successfully!", Objects.Updates.UpdateUserItem.eUpdateUserType.Success, Objects.Updates.UpdateUserItem.eAction.NoAction)
             End If
         Catch ex As Exception
             ' Errors during load are reported and the splash is set to the Error stage. Nothing is
@@ -39,7 +39,7 @@ Partial Public Class FrmMain
             ' Done in Shown, so the warning and the settings view come after the main form is
             ' first displayed.
             If Manager.Process("IsValid", 1) = False Then
-                PublicUpdMessage("WARNING: Your trial period has expired", Objects.Updates.UpdateUserItem.eUpdateUserType.Warning_Pri, Objects.Updates.UpdateUserItem.eAction.ViewSettings)
+                PublicUpdMessage("WARNING: Your trial period has expired", Objects.Updates.UpdateUserItem.eUpdateUserType.Warning, Objects.Updates.UpdateUserItem.eAction.OpenSettingsTray)
                 ViewSettings(True)
             End If
         Catch ex As Exception
@@ -54,7 +54,7 @@ Partial Public Class FrmMain
             If m_bIgnoreFormCloseEvent = False Then
                 ' Recording stops before the settings are written. An exception here is reported,
                 ' and the close is not cancelled.
-                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Unspecified))
+                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Default))
                 MySettings.Update()
                 Grid_RecentlyRecorded.SaveLayoutToDisk()
             End If
@@ -104,7 +104,7 @@ Partial Public Class FrmMain
 
                 'Write a message
                 If m_iSelectedDeviceID > -1 Then
-                    PublicUpdMessage("Recording Device: " & sInputDevicesDescription, Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.None)
+                    PublicUpdMessage("Recording Device: " & sInputDevicesDescription, Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.NoAction)
                 End If
 
                 'Refresh the Format and Channels 
@@ -127,7 +127,7 @@ Partial Public Class FrmMain
             If m_iSelectedChannelID <> value Then
                 m_iSelectedChannelID = value
 
-                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Unspecified))
+                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Default))
                 StartSilentlyRecording() 'This will show the VU meter
                 TestVolumeControl()
 
@@ -146,7 +146,7 @@ Partial Public Class FrmMain
             If m_iSelectedFormatID <> value Then
                 m_iSelectedFormatID = value
 
-                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Unspecified))
+                StopRecording(Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.Default))
                 StartSilentlyRecording() 'This will show the VU meter
 
                 MySettings.SelectedSoundCardFormatID = value
@@ -321,7 +321,7 @@ Partial Public Class FrmMain
         Finally
             ' Runs even when a step above throws. There is no Catch, so the exception still
             ' reaches the caller after this message.
-            PublicUpdMessage("Application Started", Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.None)
+            PublicUpdMessage("Application Started", Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.NoAction)
         End Try
     End Sub
 

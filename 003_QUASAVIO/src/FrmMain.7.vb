@@ -55,7 +55,7 @@ Partial Public Class FrmMain
                '  Start the countdown
                m_bIsStopRecordingCountingDown = True
                ' Singular for exactly 1: "1 second", "5 seconds".
-               PublicUpdMessage("Stop requested - " & "Recorder is counting down from " & MySettings.FadeOutSeconds & " second" & IIf(MySettings.FadeOutSeconds = 1, "", "s"), Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.None)
+               PublicUpdMessage("Stop requested - " & "Recorder is counting down from " & MySettings.FadeOutSeconds & " second" & IIf(MySettings.FadeOutSeconds = 1, "", "s"), Objects.Updates.UpdateUserItem.eUpdateUserType.Information, Objects.Updates.UpdateUserItem.eAction.NoAction)
 
                Return Nothing
             End If
@@ -70,7 +70,7 @@ Partial Public Class FrmMain
                  MySettings.FadeOut_RecordForFadeOutLengthOnStop AndAlso (MySettings.FadeOutSeconds > 0) Then
                   ' All other fade-out conditions here match the branch above, so this warning
                   ' only shows when FadeOutEnabled is False.
-                  PublicUpdMessage("Delayed stop was not applied as 'Fade Out' was not active", Objects.Updates.UpdateUserItem.eUpdateUserType.Warning, Objects.Updates.UpdateUserItem.eAction.None)
+                  PublicUpdMessage("Delayed stop was not applied as 'Fade Out' was not active", Objects.Updates.UpdateUserItem.eUpdateUserType.Warning, Objects.Updates.UpdateUserItem.eAction.NoAction)
                End If
             End If
          End If

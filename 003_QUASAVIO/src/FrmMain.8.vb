@@ -14,7 +14,6 @@ Partial Public Class FrmMain
 
 #Region "Declarations"
 
-    Private Const m_cMaxGainAllowed As Integer = 1000
 
 #End Region
 
@@ -199,13 +198,13 @@ Partial Public Class FrmMain
 
             With Record.RecordedItem
 
-                UserUpdate = PublicUpdMessage("Loading Recorded Media ... ", UpdateUserItem.eUpdateUserType.eIsProcessing, UpdateUserItem.eAction.eNone)
+                UserUpdate = PublicUpdMessage("Loading Recorded Media ... ", UpdateUserItem.eUpdateUserType.Normal, UpdateUserItem.eAction.NoAction)
 
                 ' When this check fails the job stops here and shows the trial-expired message.
                 ' The Finally block still deletes the temp file and advances the queue.
                 If Manager.Process("IsValid", 1) = False Then
                     UserUpdate.Body = "Error: Your recording was ignored. Trial has expired"
-                    UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.eIsError
+                    UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.Warning
 
                     PublicUpdMessage_RefreshChild(UserUpdate)
 
@@ -267,7 +266,7 @@ Partial Public Class FrmMain
                 If MySettings.IgnoreRecordingsUnderXSecs > -1 AndAlso AuSoundEditor_Recording.GetSoundDuration() < (MySettings.IgnoreRecordingsUnderXSecs * 1000) Then
 
                     UserUpdate.Body = "Completed: Recording was ignored as media was too short"
-                    UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.eIsError
+                    UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.Warning
 
                     PublicUpdMessage_RefreshChild(UserUpdate)
 
@@ -338,7 +337,7 @@ Partial Public Class FrmMain
                 LogToFile("   Sound Output complete")
 
                 UserUpdate.Body = "Completed - " & Record.RecordedItem.SaveAsFilename
-                UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.eIsComplete
+                UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.Success
 
                 PublicUpdMessage_RefreshChild(UserUpdate)
 
@@ -349,7 +348,7 @@ Partial Public Class FrmMain
         Catch ex As Exception
             If UserUpdate IsNot Nothing Then
                 UserUpdate.Body = "An error occured while processing this file"
-                UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.eIsError
+                UserUpdate.UpdateUserType = UpdateUserItem.eUpdateUserType.Warning
                 PublicUpdMessage_RefreshChild(UserUpdate)
             End If
 

@@ -18,7 +18,6 @@ Partial Public Class FrmMain
     ''' Used below only as the factor that turns fade seconds into editor positions, so 3 seconds
     ''' become 3000.
     ''' </summary>
-    Private Const m_cMaxGainAllowed As Integer = 1000
 
 #Region "Action Events"
 

@@ -1192,7 +1192,7 @@ Partial Class FrmMain
         Me.HTFRVUMeterSkinOUT.Location = New System.Drawing.Point(79, 97)
         Me.HTFRVUMeterSkinOUT.Margin = New System.Windows.Forms.Padding(2, 3, 2, 3)
         Me.HTFRVUMeterSkinOUT.Name = "HTFRVUMeterSkinOUT"
-        Me.HTFRVUMeterSkinOUT.SilenceDetectionDirection = QUASAVIO.Objects.UserControls.HTFRVUMeterSkinnable.eSilenceDetectionDirection.eRight
+        Me.HTFRVUMeterSkinOUT.SilenceDetectionDirection = QUASAVIO.Objects.UserControls.HTFRVUMeterSkinnable.eSilenceDetectionDirection.SilenceAtEnd
         Me.HTFRVUMeterSkinOUT.Size = New System.Drawing.Size(74, 390)
         Me.HTFRVUMeterSkinOUT.TabIndex = 65
         '
@@ -1206,7 +1206,7 @@ Partial Class FrmMain
         Me.HTFRVUMeterSkinIN.Location = New System.Drawing.Point(17, 97)
         Me.HTFRVUMeterSkinIN.Margin = New System.Windows.Forms.Padding(2, 3, 2, 3)
         Me.HTFRVUMeterSkinIN.Name = "HTFRVUMeterSkinIN"
-        Me.HTFRVUMeterSkinIN.SilenceDetectionDirection = QUASAVIO.Objects.UserControls.HTFRVUMeterSkinnable.eSilenceDetectionDirection.eLeft
+        Me.HTFRVUMeterSkinIN.SilenceDetectionDirection = QUASAVIO.Objects.UserControls.HTFRVUMeterSkinnable.eSilenceDetectionDirection.SilenceAtStart
         Me.HTFRVUMeterSkinIN.Size = New System.Drawing.Size(54, 390)
         Me.HTFRVUMeterSkinIN.TabIndex = 55
         '

@@ -62,7 +62,7 @@ Partial Public Class FrmSettings
                     ' does not exist.
                     If Trim(oItem.FolderPath) = String.Empty OrElse Not (New DirectoryInfo(oItem.FolderPath)).Exists Then
                         UserControls.Msgbox.Core.ShowDialog("Warning: The folder path specified for output type '" & oItem.Description & "' does not exist!" & vbNewLine & vbNewLine & _
-                                                 "You must select a valid path before closing this screen", UserControls.Msgbox.Core.eButtons.OK, UserControls.Msgbox.Core.eImages.Warning, "Folder does not exist")
+                                                 "You must select a valid path before closing this screen", UserControls.Msgbox.Core.eButtons.OKOnly, UserControls.Msgbox.Core.eImages.Warning, "Folder does not exist")
                         ' Only the first bad folder is reported. The form stays open and nothing
                         ' is saved until every active output type has an existing folder.
                         Exit Sub
@@ -516,6 +516,175 @@ Partial Public Class FrmSettings
         End Try
     End Sub
 
+
+#End Region
+
+#Region " Refresh 'MP3 Encoding', 'Gain Presets', 'Devices' and 'About Us' tabs "
+
+    Private Sub RefreshMp3EncodingTab()
+        Try
+            'Populate the bitrate combos
+            If Cbo_Mp3Encoding_VBR_Bits.DataSource Is Nothing Then
+                Cbo_Mp3Encoding_VBR_Bits.DataSource = GetCollectionFromEnum(GetType(MySettings.SavedSettings.eMP3_VBR_Bitrate))
+                Cbo_Mp3Encoding_VBR_Bits.DataBindings("Value").ReadValue()
+            End If
+            If Cbo_Mp3Encoding_CBR_ABR_Bits.DataSource Is Nothing Then
+                Cbo_Mp3Encoding_CBR_ABR_Bits.DataSource = GetCollectionFromEnum(GetType(MySettings.SavedSettings.eMP3_CBR_ABR_Bitrates))
+                Cbo_Mp3Encoding_CBR_ABR_Bits.DataBindings("Value").ReadValue()
+            End If
+
+            'Select the encoding mode
+            Select Case m_oCurrentSettings.MP3Encoding_Mode
+                Case 1 : Opt_MP3Encoding_CBR.Checked = True
+                Case 2 : Opt_MP3Encoding_VBR.Checked = True
+                Case 3 : Opt_MP3Encoding_ABR.Checked = True
+            End Select
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub RefreshGainAdjustment()
+        Try
+            Select Case m_oCurrentSettings.GainAdjustmentTarget
+                Case 1 : Opt_Gain_HardwareFirst.Checked = True
+                Case 2 : Opt_Gain_HardwareOnly.Checked = True
+                Case 3 : Opt_Gain_SoftwareOnly.Checked = True
+            End Select
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub RefreshDeviceTab()
+        Try
+            ' Filled once from the lists the main window read from the sound card. Items are added
+            ' before the current one is selected, so no ValueChanged reaches the main window.
+            If Cbo_Devices.Items.Count = 0 Then
+                Dim oMainForm As FrmMain = DirectCast(SharedElements.Objects.MDIForm, FrmMain)
+                FillDeviceCombo(Cbo_Devices, m_oDevices, oMainForm.SelectedDeviceID)
+                FillDeviceCombo(Cbo_DeviceChannels, m_oChannels, oMainForm.SelectedChannelID)
+                FillDeviceCombo(Cbo_DeviceFormats, m_oFormats, oMainForm.SelectedFormatID)
+                FillDeviceCombo(Cbo_PlaybackDevice, m_oPlaybackDevices, m_oCurrentSettings.SelectedPlaybackDeviceID)
+            End If
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub FillDeviceCombo(ByVal Combo As Infragistics.Win.UltraWinEditors.UltraComboEditor, ByVal Coll As ComboItemColl, ByVal SelectedID As Integer)
+        If Coll Is Nothing Then Exit Sub
+        For Each oItem As ComboItem In Coll
+            Combo.Items.Add(oItem.ID, oItem.Display)
+        Next
+        SelectIDInCombo(SelectedID, Combo)
+    End Sub
+
+    ''' <summary>
+    ''' Shows the licence's serial, expiry and status once, or again when ForceRefresh is set.
+    ''' </summary>
+    Private Sub RefreshAboutUs(ByVal ForceRefresh As Boolean)
+        Try
+            If m_bAboutUsRefreshed AndAlso Not ForceRefresh Then Exit Sub
+            Dim oLicenseInfo As LicenseInfo = DirectCast(Manager.Process("LicInfo", 1), LicenseInfo)
+            Lbl_SerialNum.Text = oLicenseInfo.SerialNumber
+            Lbl_SerialExpiry.Text = oLicenseInfo.ExpiryDate
+            Lbl_SerialStatus.Text = oLicenseInfo.Status
+            m_bAboutUsRefreshed = True
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+#End Region
+
+#Region " Option, trackbar, link and registration events "
+
+    Private Sub Opt_Fade_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt_FadeIn_Linear.CheckedChanged, Opt_FadeIn_Exponential.CheckedChanged, Opt_FadeIn_Cosine.CheckedChanged, Opt_FadeIn_Smooth.CheckedChanged, Opt_FadeIn_Custom.CheckedChanged, _
+                                                                                                  Opt_FadeOut_Linear.CheckedChanged, Opt_FadeOut_Exponential.CheckedChanged, Opt_FadeOut_Cosine.CheckedChanged, Opt_FadeOut_Smooth.CheckedChanged, Opt_FadeOut_Custom.CheckedChanged
+        Try
+            If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
+            ' The curve types are stored as 1 to 5 in the order of the options, as RefreshFadingTab reads them.
+            Dim iFadeIn As Integer = Array.IndexOf(New Object() {Opt_FadeIn_Linear, Opt_FadeIn_Exponential, Opt_FadeIn_Cosine, Opt_FadeIn_Smooth, Opt_FadeIn_Custom}, sender) + 1
+            Dim iFadeOut As Integer = Array.IndexOf(New Object() {Opt_FadeOut_Linear, Opt_FadeOut_Exponential, Opt_FadeOut_Cosine, Opt_FadeOut_Smooth, Opt_FadeOut_Custom}, sender) + 1
+            If iFadeIn > 0 Then
+                m_oCurrentSettings.FadeInCurveType = iFadeIn
+                If m_iSettingsCurveDesigner_FadeIn_Id <> 0 Then AuSoundEditor.Effects.CurveDesigner.DisplayCurveType(m_iSettingsCurveDesigner_FadeIn_Id, iFadeIn)
+            Else
+                m_oCurrentSettings.FadeOutCurveType = iFadeOut
+                If m_iSettingsCurveDesigner_FadeOut_Id <> 0 Then AuSoundEditor.Effects.CurveDesigner.DisplayCurveType(m_iSettingsCurveDesigner_FadeOut_Id, iFadeOut)
+            End If
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Opt_Gain_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt_Gain_HardwareFirst.CheckedChanged, Opt_Gain_HardwareOnly.CheckedChanged, Opt_Gain_SoftwareOnly.CheckedChanged
+        Try
+            If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
+            m_oCurrentSettings.GainAdjustmentTarget = Array.IndexOf(New Object() {Opt_Gain_HardwareFirst, Opt_Gain_HardwareOnly, Opt_Gain_SoftwareOnly}, sender) + 1
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Opt_MP3Encoding_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt_MP3Encoding_CBR.CheckedChanged, Opt_MP3Encoding_VBR.CheckedChanged, Opt_MP3Encoding_ABR.CheckedChanged
+        Try
+            If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
+            m_oCurrentSettings.MP3Encoding_Mode = Array.IndexOf(New Object() {Opt_MP3Encoding_CBR, Opt_MP3Encoding_VBR, Opt_MP3Encoding_ABR}, sender) + 1
+            ' VBR takes a preset, CBR and ABR a bitrate.
+            Cbo_Mp3Encoding_VBR_Bits.Enabled = (sender Is Opt_MP3Encoding_VBR)
+            Cbo_Mp3Encoding_CBR_ABR_Bits.Enabled = (sender IsNot Opt_MP3Encoding_VBR)
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Track_Preset_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Track_Preset1.ValueChanged, Track_Preset2.ValueChanged, Track_Preset3.ValueChanged, Track_Preset4.ValueChanged, Track_Preset5.ValueChanged
+        Try
+            Dim iPreset As Integer = Array.IndexOf(New Object() {Track_Preset1, Track_Preset2, Track_Preset3, Track_Preset4, Track_Preset5}, sender)
+            Dim oLabel() As QUASAVIOLabel = {Lbl_Preset1_Val, Lbl_Preset2_Val, Lbl_Preset3_Val, Lbl_Preset4_Val, Lbl_Preset5_Val}
+            oLabel(iPreset).Text = CStr(DirectCast(sender, Infragistics.Win.UltraWinEditors.UltraTrackBar).Value)
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Chk_FadeOut_ContinueRec_BeforeTooltipIsShown(ByVal sender As Object, ByRef Text As String) Handles Chk_FadeOut_ContinueRec.BeforeTooltipIsShown
+        Text += vbCrLf & vbCrLf & "Fade Out is set to " & m_oCurrentSettings.FadeOutSeconds & " second" & IIf(m_oCurrentSettings.FadeOutSeconds = 1, "", "s")
+    End Sub
+
+    Private Sub Tab_AboutUs_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Tab_AboutUs.Paint
+        RefreshAboutUs(False)
+    End Sub
+
+    Private Sub Link_OpenWeb_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_OpenWeb.LinkClicked
+        Try
+            Process.Start(Link_OpenWeb.Text)
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Link_PurchaseApp_LinkClicked(ByVal sender As Object, ByVal e As System.Windows.Forms.LinkLabelLinkClickedEventArgs) Handles Link_PurchaseApp.LinkClicked
+        Try
+            Process.Start(GetQUASAVIORecorderURL)
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub Cmd_SerialRegister_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Cmd_SerialRegister.Click
+        Try
+            If Manager.Register(Trim(Txt_SerialNewSerial.Text)) Then
+                RefreshAboutUs(True)
+            Else
+                Lbl_SerialStatus.Text = "The serial number was refused"
+            End If
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
+    End Sub
 
 #End Region
 

@@ -478,6 +478,7 @@ End Class
         HardwareFirst = 1   ' When setting the gain %, try hardware first, then use software
         HardwareOnly = 2    ' When setting the gain %, only use hardware
         SoftwareOnly = 3    ' When setting the gain %, only use software
+        NoGainAdjustment = 4 ' Presets leave the gain alone
     End Enum
 
 #End Region

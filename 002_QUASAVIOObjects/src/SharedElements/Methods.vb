@@ -12,7 +12,7 @@ Public Class Methods
     Public Shared Sub ShowTooltipOnControl(ByVal Control As Control, ByVal Text As String)
         Try
             If ToolTipManager IsNot Nothing Then
-                If MySettings.ShowHelpTooltips Then
+                If Objects.MySettings.ShowHelpTooltips Then
                     Dim oToolTip As New Infragistics.Win.UltraWinToolTip.UltraToolTipInfo
                     With oToolTip
                         .ToolTipText = Text
@@ -44,6 +44,15 @@ Public Class Methods
         Catch ex As Exception
             RaiseQuickError(ex)
         End Try
+    End Sub
+
+    ''' <summary>
+    ''' Shows the control's tooltip text while the mouse is over it, if it has one; a '#' in it
+    ''' becomes a line break.
+    ''' </summary>
+    Public Shared Sub ShowTooltipWhileOver(ByVal Control As Control, ByVal TooltipText As Func(Of String))
+        AddHandler Control.MouseEnter, Sub() If TooltipText() <> String.Empty Then ShowTooltipOnControl(Control, Replace(TooltipText(), "#", vbCrLf))
+        AddHandler Control.MouseLeave, Sub() HideTooltipIfVisible(Control)
     End Sub
 
     Public Shared Function GetCollectionFromEnum(ByVal enumObj As Type) As ComboCollection.ComboItemColl
@@ -163,6 +172,8 @@ Public Class Methods
         SettingsFolder
         SkinFolder
         Banners
+        Resources
+        None
     End Enum
 
     Public Shared Function ApplicationDirectory() As String
@@ -179,6 +190,7 @@ Public Class Methods
             Case eAppPathType.TemporaryFolder : sRet = sRet & "Temporary"
             Case eAppPathType.SkinFolder : sRet = sRet & "Skins"
             Case eAppPathType.Banners : sRet = sRet & "Banners"
+            Case eAppPathType.Resources : sRet = sRet & "Resources"
         End Select
         If Right(sRet, 1) <> "\" Then sRet = sRet & "\"
         Return sRet
@@ -286,7 +298,7 @@ Public Class Methods
         NumbersOnly
     End Enum
 
-    Public Shared Function StripSpecialCharacters(ByVal s As String, ByVal keepchars As eStripSpecialCharacters, Optional ByVal IgnoreChars() As Char = Nothing) As String
+    Public Shared Function StripSpecialCharacters(ByVal s As String, Optional ByVal keepchars As eStripSpecialCharacters = eStripSpecialCharacters.LettersAndNumbers, Optional ByVal IgnoreChars() As Char = Nothing) As String
         Dim RetVal As String = String.Empty
         Dim nChar As String
         Dim nSkipChar As Boolean = False

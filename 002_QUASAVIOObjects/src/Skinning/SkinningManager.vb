@@ -85,7 +85,7 @@ Namespace Skinning
                             ' even if the old font used points. Setting only FontName keeps the
                             ' old size and unit. The style is always kept.
                             oControl.Font = New Font( _
-                                IIf(oElement.FontName <> String.Empty, oElement.FontName, oControl.Font.Name), _
+                                CStr(IIf(oElement.FontName <> String.Empty, oElement.FontName, oControl.Font.Name)), _
                                 IIf(oElement.FontSize > 0, oElement.FontSize, oControl.Font.Size), _
                                 oControl.Font.Style, _
                                 CType(IIf(oElement.FontSize > 0, GraphicsUnit.Pixel, _

@@ -67,6 +67,7 @@ Namespace Updates
         Public Enum eAction
             NoAction = 0
             TrialExpired = 1
+            OpenSettingsTray = 2
         End Enum
 
         Public Enum eUpdateUserType

@@ -14,7 +14,7 @@ Namespace UserControls
 ''' timer lets the peak-hold marks fall back, and a draggable marker sets the level used for silence
 ''' detection while recording.
 ''' </summary>
-Public Class HTFRVUMeterSkinnable
+Partial Public Class HTFRVUMeterSkinnable
 
     ''' <summary>
     ''' Kept as the floor of the last input; -100 stands for silence until the first SetValue.

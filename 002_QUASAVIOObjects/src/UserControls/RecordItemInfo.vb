@@ -121,7 +121,7 @@ Public Class RecordItemInfo
                     If m_oRecordedItem.RenameFile Then
                         SharedElements.Objects.RecentlyRecorded.Update()
                     Else
-                        UserControls.Msgbox.Core.ShowDialog("The file could not be renamed", UserControls.Msgbox.Core.eButtons.Ok, UserControls.Msgbox.Core.eImages.Error, "Error")
+                        UserControls.Msgbox.Core.ShowDialog("The file could not be renamed", UserControls.Msgbox.Core.eButtons.OKOnly, UserControls.Msgbox.Core.eImages.Error, "Error")
                     End If
                 End If
                 RaiseEvent_OpenAuDJStudioSound(GridRow)
@@ -161,7 +161,7 @@ Public Class RecordItemInfo
                 ' "/select," opens Explorer with the file highlighted.
                 System.Diagnostics.Process.Start("explorer.exe", "/select,""" & m_oRecordedItem.Path & """")
             Else
-                UserControls.Msgbox.Core.ShowDialog("The file '" & m_oRecordedItem.SaveAsFilename & "' does not appear to exist", UserControls.Msgbox.Core.eButtons.Ok, UserControls.Msgbox.Core.eImages.Exclamation, "File not found")
+                UserControls.Msgbox.Core.ShowDialog("The file '" & m_oRecordedItem.SaveAsFilename & "' does not appear to exist", UserControls.Msgbox.Core.eButtons.OKOnly, UserControls.Msgbox.Core.eImages.Exclamation, "File not found")
                 ' DirectoryName comes from the path string alone, so the folder can still be
                 ' opened when the file is gone.
                 System.Diagnostics.Process.Start("explorer.exe", """" & (New IO.FileInfo(m_oRecordedItem.Path)).DirectoryName & """")

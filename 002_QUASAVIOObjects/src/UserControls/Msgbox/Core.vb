@@ -12,7 +12,7 @@ Namespace UserControls.Msgbox
         ''' Convenience overload. Every option not given here keeps its MsgboxArgs default,
         ''' including no callback, so the dialog is always modal.
         ''' </summary>
-        Public Shared Function ShowDialog(ByVal prompt As String, ByVal buttons As eButtons, ByVal image As eImages, ByVal title As String) As cDialogResult
+        Public Shared Function ShowDialog(ByVal prompt As String, Optional ByVal buttons As eButtons = eButtons.OKOnly, Optional ByVal image As eImages = eImages.QuestionMark, Optional ByVal title As String = Nothing) As cDialogResult
 
             Dim Args As New MsgboxArgs
             With Args
@@ -34,21 +34,21 @@ Namespace UserControls.Msgbox
             If Args.NonModalCallback Is Nothing Then
                 'View in modal form
                 ShowForm(MsgboxForm)
-                ' IIf returns Object, which is converted to Double here. The result is -1 when the
+                ' If returns Object, which is converted to Double here. The result is -1 when the
                 ' numeric box is absent or its value is not numeric, so callers cannot tell that
                 ' case apart from a typed -1.
-                Dim dblNumericVal As Double = IIf(MsgboxForm.Txt_Numeric IsNot Nothing AndAlso IsNumeric(MsgboxForm.Txt_Numeric.Value), _
+                Dim dblNumericVal As Double = If(MsgboxForm.Txt_Numeric IsNot Nothing AndAlso IsNumeric(MsgboxForm.Txt_Numeric.Value), _
                                                         MsgboxForm.Txt_Numeric.Value, _
                                                         -1)
                 ' Username, password and free text all come back as String.Empty, never Nothing,
                 ' when the control is absent or left blank.
-                Dim sUsername As String = IIf(MsgboxForm.Txt_UserName IsNot Nothing AndAlso MsgboxForm.Txt_UserName.Text <> String.Empty, _
+                Dim sUsername As String = If(MsgboxForm.Txt_UserName IsNot Nothing AndAlso MsgboxForm.Txt_UserName.Text <> String.Empty, _
                                               MsgboxForm.Txt_UserName.Text, _
                                               String.Empty)
-                Dim sPassword As String = IIf(MsgboxForm.Txt_Password IsNot Nothing AndAlso MsgboxForm.Txt_Password.Text <> String.Empty, _
+                Dim sPassword As String = If(MsgboxForm.Txt_Password IsNot Nothing AndAlso MsgboxForm.Txt_Password.Text <> String.Empty, _
                                               MsgboxForm.Txt_Password.Text, _
                                               String.Empty)
-                Dim sTextboxVal As String = IIf(MsgboxForm.Txt_Textbox IsNot Nothing AndAlso MsgboxForm.Txt_Textbox.Text <> String.Empty, _
+                Dim sTextboxVal As String = If(MsgboxForm.Txt_Textbox IsNot Nothing AndAlso MsgboxForm.Txt_Textbox.Text <> String.Empty, _
                                                 MsgboxForm.Txt_Textbox.Text, _
                                                 String.Empty)
                 ' LookupID is always String.Empty on this path, so LookupResult reads empty for
@@ -191,8 +191,8 @@ Namespace UserControls.Msgbox
             ''' </summary>
             Public Sub New()
                 m_oButtonCaptions = New ButtonCaptionArgs
-                m_eButtons = eButtons.Ok
-                m_eImages = eImages.Question
+                m_eButtons = eButtons.OKOnly
+                m_eImages = eImages.QuestionMark
                 m_eJumpMouseToButton = eJumpMouseToButton.DontMoveMouse
                 m_bLookup_ReadonlyTextbox = True
                 m_iDefaultLookupID = -1
@@ -400,12 +400,13 @@ Namespace UserControls.Msgbox
             Exclamation
             Warning
             [Stop]
-            Question
+            QuestionMark
             [Error]
+            None
         End Enum
 
         Public Enum eButtons
-            Ok
+            OKOnly
             YesNo
             OkCancel
             YesNoCancel

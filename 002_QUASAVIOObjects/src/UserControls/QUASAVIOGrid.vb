@@ -1,0 +1,78 @@
+Imports Infragistics.Win.UltraWinGrid
+Imports QUASAVIO.Objects.SharedElements
+
+Namespace UserControls
+''' <summary>
+''' Grid with the QUASAVIO tooltip handling. It keeps its band 0 column layout (key, caption,
+''' width, hidden, position) in Settings\GridLayout.&lt;grid name&gt;.config: SaveLayoutToDisk writes
+''' it and the next InitializeLayout puts it back. A right click opens FrmColumnOptions for the
+''' active cell's column.
+''' </summary>
+Public Class QUASAVIOGrid
+    Inherits UltraGrid
+
+    Sub New()
+        Methods.ShowTooltipWhileOver(Me, Function() TooltipText)
+    End Sub
+
+    Public Property TooltipText() As String
+    Public Property TooltipsAlwaysShow() As Boolean = False
+
+    Private ReadOnly Property LayoutPath() As String
+        Get
+            Return Methods.ApplicationDirectory(Methods.eAppPathType.SettingsFolder) & "GridLayout." & Me.Name & ".config"
+        End Get
+    End Property
+
+    Public Sub SaveLayoutToDisk()
+        Try
+            If Me.DisplayLayout.Bands.Count > 0 Then
+                MySettings.GridLayoutColumnColl.SaveToPath(Me, LayoutPath)
+            End If
+        Catch ex As Exception
+            Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    ''' <summary>
+    ''' Saved columns that no longer exist are skipped; positions are applied lowest first.
+    ''' </summary>
+    Private Sub QUASAVIOGrid_InitializeLayout(ByVal sender As Object, ByVal e As InitializeLayoutEventArgs) Handles MyBase.InitializeLayout
+        Try
+            If Not New IO.FileInfo(LayoutPath).Exists OrElse e.Layout.Bands.Count = 0 Then Exit Sub
+            Dim oColl As MySettings.GridLayoutColumnColl = MySettings.GridLayoutColumnColl.LoadFromPath(LayoutPath)
+            Dim oItems As New List(Of MySettings.GridLayoutColumnItem)
+            For Index As Integer = 0 To oColl.Count - 1
+                oItems.Add(oColl(Index))
+            Next
+            oItems.Sort(Function(x, y) x.VisiblePos.CompareTo(y.VisiblePos))
+            Dim oColumns As ColumnsCollection = e.Layout.Bands(0).Columns
+            For Each oItem As MySettings.GridLayoutColumnItem In oItems
+                If oColumns.Exists(oItem.Key) Then
+                    With oColumns(oItem.Key)
+                        .Header.Caption = oItem.Caption
+                        .Width = oItem.Width
+                        .Hidden = oItem.IsHidden
+                        .Header.VisiblePosition = oItem.VisiblePos
+                    End With
+                End If
+            Next
+        Catch ex As Exception
+            Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub QUASAVIOGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
+        Try
+            If e.Button = MouseButtons.Right AndAlso Me.ActiveCell IsNot Nothing Then
+                Using oForm As New FrmColumnOptions(Me)
+                    oForm.ShowDialog(Me.FindForm())
+                End Using
+            End If
+        Catch ex As Exception
+            Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
+
+End Class
+End Namespace

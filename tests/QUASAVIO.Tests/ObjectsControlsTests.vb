@@ -1,0 +1,150 @@
+Imports System.Drawing
+Imports System.Windows.Forms
+Imports QUASAVIO.Objects.Skinning
+Imports QUASAVIO.Objects.UserControls
+Imports QUASAVIO.Objects.UserControls.Msgbox
+
+' The Objects library's controls: skinning and the level meter, the message box and option boxes.
+<Collection("Objects")>
+Public Class ObjectsControlsTests
+    Implements IDisposable
+
+    Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "skin_" & Guid.NewGuid().ToString("N"))
+    Private Shared ReadOnly m_oOn As Color = Color.FromArgb(0, 255, 0)
+    Private Shared ReadOnly m_oOff As Color = Color.FromArgb(64, 64, 64)
+
+    Public Sub New()
+        QUASAVIO.Objects.SharedElements.Objects.MySettings = New QUASAVIO.Objects.MySettings.SavedSettings
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        If Directory.Exists(m_sDir) Then Directory.Delete(m_sDir, True)
+    End Sub
+
+    Private Sub WriteImage(sName As String, iWidth As Integer, iHeight As Integer, oColor As Color)
+        Using oBitmap As New Bitmap(iWidth, iHeight), oGraphics As Graphics = Graphics.FromImage(oBitmap)
+            oGraphics.Clear(oColor)
+            oBitmap.Save(Path.Combine(m_sDir, "Images", sName), Imaging.ImageFormat.Png)
+        End Using
+    End Sub
+
+    ' Levels 0 (the clip level), -10, -20 and -30, with one entry that is not a number; rows
+    ' 4 px high, 2 px apart, starting 2 px down.
+    Private Sub WriteSkin()
+        Directory.CreateDirectory(Path.Combine(m_sDir, "Images"))
+        WriteImage("on.png", 8, 4, m_oOn)
+        WriteImage("off.png", 8, 4, m_oOff)
+        For Each sName As String In New String() {"mark.png", "markover.png", "markflash.png"}
+            WriteImage(sName, 4, 4, Color.Blue)
+        Next
+        File.WriteAllText(Path.Combine(m_sDir, "Skin.xml"),
+            "<?xml version=""1.0""?><SkinInfo><SkinTitle>Test</SkinTitle>" &
+            "<VUMeterImageName>on.png</VUMeterImageName><VUMeterOffImageName>off.png</VUMeterOffImageName>" &
+            "<VUMeterImageHeight>4</VUMeterImageHeight><VUMeterImagePadding>2</VUMeterImagePadding>" &
+            "<VUMeterHeightBetweenLevels>2</VUMeterHeightBetweenLevels>" &
+            "<VUMeterLevels>-10,0/Clip/1,-30,loud,-20</VUMeterLevels>" &
+            "<SilenceDetectionImgStart>mark.png</SilenceDetectionImgStart><SilenceDetectionImgStartOver>markover.png</SilenceDetectionImgStartOver>" &
+            "<SilenceDetectionImgStartFlash>markflash.png</SilenceDetectionImgStartFlash>" &
+            "<ElementCollection><SkinElementItem><ControlName>Lbl_Title</ControlName><X>5</X><Forecolor>Red</Forecolor></SkinElementItem></ElementCollection>" &
+            "</SkinInfo>")
+    End Sub
+
+    ' Counts the pixels of one colour along the middle of each meter row.
+    Private Shared Function RowCounts(oMeter As Control, oColor As Color) As Integer()
+        Using oBitmap As New Bitmap(oMeter.Width, oMeter.Height)
+            oMeter.DrawToBitmap(oBitmap, New Rectangle(0, 0, oMeter.Width, oMeter.Height))
+            Dim iCounts(3) As Integer
+            For iRow As Integer = 0 To 3
+                For iX As Integer = 0 To oBitmap.Width - 1
+                    If oBitmap.GetPixel(iX, 2 + iRow * 6 + 2).ToArgb() = oColor.ToArgb() Then iCounts(iRow) += 1
+                Next
+            Next
+            Return iCounts
+        End Using
+    End Function
+
+    <Fact>
+    Public Sub SkinLoadsAndTheMeterLightsTheLevelsAtOrBelowEachChannel()
+        WriteSkin()
+        Using oForm As New Form
+            Dim oMeter As New HTFRVUMeterSkinnable With {.Name = "HTFRVUMeterSkinIN", .Size = New Size(120, 60), .BackColor = Color.White}
+            Dim oLabel As New QUASAVIOLabel With {.Name = "Lbl_Title"}
+            oForm.Controls.Add(oMeter)
+            oForm.Controls.Add(oLabel)
+            Dim iClips As Integer = 0
+            AddHandler oMeter.ClipCounter_SoundHasClipped, Sub(sender) iClips += 1
+
+            Dim oSkin As SkinInfo = SkinningManager.ApplySkin(m_sDir, oForm)
+
+            Assert.Equal("Test", oSkin.SkinTitle)
+            Assert.Equal(5, oLabel.Left)
+            Assert.Equal(Color.Red.ToArgb(), oLabel.ForeColor.ToArgb())
+            Assert.True(oMeter.IsVUMeterInitialised)
+            ' Rows top to bottom: 0, -10, -20, -30. The first paint lays them out, all off.
+            Assert.Equal(New Integer() {16, 16, 16, 16}, RowCounts(oMeter, m_oOff))
+
+            oMeter.SetValue(-15, -25)
+            Assert.Equal(New Integer() {0, 0, 8, 16}, RowCounts(oMeter, m_oOn))
+            Assert.Equal(0, iClips)
+
+            oMeter.SetValue(0.5, -40)
+            ' The right channel is off at -30, but its peak mark from -25 still holds there.
+            Assert.Equal(New Integer() {8, 8, 8, 16}, RowCounts(oMeter, m_oOn))
+            Assert.Equal(1, iClips)
+        End Using
+    End Sub
+
+    ' Presses the button with the given text (or closes the window when Nothing) once the box is up.
+    Private Shared Function ShowAndAnswer(oArgs As Core.MsgboxArgs, sButton As String) As Core.cDialogResult
+        Dim oTimer As New Timer With {.Interval = 50}
+        AddHandler oTimer.Tick,
+            Sub()
+                For Each oForm As Form In Application.OpenForms
+                    If TypeOf oForm Is QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm Then
+                        oTimer.Stop()
+                        If sButton Is Nothing Then
+                            oForm.Close()
+                        Else
+                            oForm.Controls.OfType(Of Button).First(Function(b) b.Text = sButton).PerformClick()
+                        End If
+                        Exit For
+                    End If
+                Next
+            End Sub
+        oTimer.Start()
+        Try
+            Return Core.ShowDialog(oArgs)
+        Finally
+            oTimer.Dispose()
+        End Try
+    End Function
+
+    <Fact>
+    Public Sub MsgboxReturnsTheButtonPressed()
+        Dim oArgs As New Core.MsgboxArgs With {.Prompt = "Delete?", .Buttons = Core.eButtons.YesNoCancel, .ShowNumericBox = True, .NumericBoxDefaultVal = 7}
+        oArgs.ButtonCaptions.NoCaption = "Keep"
+        Dim oResult As Core.cDialogResult = ShowAndAnswer(oArgs, "Keep")
+        Assert.Equal(Core.eDialogResult.No, oResult.Button)
+        Assert.Equal(7.0, oResult.NumericVal)
+
+        Assert.Equal(Core.eDialogResult.UserClosedForm, ShowAndAnswer(New Core.MsgboxArgs With {.Prompt = "Hi"}, Nothing).Button)
+    End Sub
+
+    <Fact>
+    Public Sub OptionBoxesAreExclusiveWithinTheirGroupNotTheirParent()
+        Using oPanel As New Panel
+            Dim oIn1 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeIn"}
+            Dim oIn2 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeIn"}
+            Dim oOut1 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeOut"}
+            oPanel.Controls.AddRange(New Control() {oIn1, oIn2, oOut1})
+
+            oIn1.Checked = True
+            oOut1.Checked = True
+            Assert.True(oIn1.Checked)
+            oIn2.Checked = True
+            Assert.False(oIn1.Checked)
+            Assert.True(oOut1.Checked)
+        End Using
+    End Sub
+
+End Class
