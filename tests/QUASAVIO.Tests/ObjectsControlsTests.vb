@@ -1,8 +1,3 @@
-Imports System.Drawing
-Imports System.Windows.Forms
-Imports QUASAVIO.Objects.Skinning
-Imports QUASAVIO.Objects.UserControls
-Imports QUASAVIO.Objects.UserControls.Msgbox
 
 ' The Objects library's controls: skinning and the level meter, the message box and option boxes.
 <Collection("Objects")>

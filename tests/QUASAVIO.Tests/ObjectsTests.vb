@@ -1,10 +1,3 @@
-Imports System.ComponentModel
-Imports QUASAVIO.Objects
-Imports QUASAVIO.Objects.AudioInfo
-Imports QUASAVIO.Objects.Core
-Imports QUASAVIO.Objects.Miscellaneous
-Imports QUASAVIO.Objects.SharedElements
-Imports QUASAVIO.Objects.MySettings
 
 ' The Objects library (002): settings and recordings files, business objects, recorded items and
 ' the shared helpers. The tests share the library's settings holder, so they run one at a time.
