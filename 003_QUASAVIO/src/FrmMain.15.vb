@@ -207,6 +207,7 @@ Partial Public Class FrmMain
             LogToFile("Gathered License info completed")
             LogToFile("Connecting to version server")
             oWebReq = New HTFRCOM.WebReq.getMp3VersionInfo
+            oWebReq.Url = MySettings.UpdateAddress
             sError = String.Empty
             cNewVersion = oWebReq.CallgetMp3VersionInfo("753" & GetUniqID(), cLicenseInfo.ToWebReqstring, sError)
             If sError <> String.Empty Then Throw New Exception("Error from Web: " & sError)
@@ -226,7 +227,7 @@ Partial Public Class FrmMain
                 cLocalFile &= IIf(Strings.Right(cLocalFile, 1) = "\", "", "\")
                 cLocalFile &= cZipFileName
 
-                cZipFile = "http://www.recorder-updates.example/Recorder/" & cZipFileName
+                cZipFile = MySettings.UpdateAddress & cZipFileName
 
                 LogToFile("Version is higher (Current Ver: " & CurrentVersion & ") - Upgrading")
 
@@ -235,7 +236,7 @@ Partial Public Class FrmMain
 
                 Dim oZipFile As New System.IO.FileInfo(cLocalFile)
                 If oZipFile.Exists Then
-                    cNewVersionPath = ApplicationDirectory(eAppPathType.None)
+                    cNewVersionPath = ApplicationDirectory(eAppPathType.SettingsFolder)
                     cNewVersionPath &= IIf(Strings.Right(cNewVersionPath, 1) = "\", "", "\")
                     cNewVersionPath &= "VersionInfo\" & cNewVersion & "\"
 
@@ -370,7 +371,7 @@ Partial Public Class FrmMain
 
         While aVS.Length <> aNS.Length
             If aVS.Length < aNS.Length Then
-                sVersion = "0." & sVersion
+                sVersion = sVersion & ".0"
                 aVS = Split(sVersion, ".")
             ElseIf aNS.Length < aVS.Length Then
                 sNew = sNew & ".0"

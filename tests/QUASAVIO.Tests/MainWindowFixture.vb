@@ -17,6 +17,7 @@ Public Class MainWindowFixture
     Implements IDisposable
 
     Public Shared ReadOnly AppDir As String = Application.StartupPath & Path.DirectorySeparatorChar
+    Public Shared ReadOnly UpdateFolder As String = Path.Combine(Path.GetTempPath(), "quasavio_updates") & Path.DirectorySeparatorChar
     Private Shared ReadOnly m_aAppFolders() As String = {"Settings", "Skins", "Temporary", "VersionInfo"}
     Private m_oUiThread As Threading.Thread
 
@@ -31,6 +32,10 @@ Public Class MainWindowFixture
         Next
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings"), AppDir & "Settings")
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Skins"), AppDir & "Skins")
+        'The version check at start asks a folder here, which holds the installed version
+        Directory.CreateDirectory(UpdateFolder & "VersionInfo")
+        File.WriteAllText(UpdateFolder & "VersionInfo/versioninfo.txt", "1.0.0.0")
+        File.WriteAllText(AppDir & "Settings/QUASAVIO.Objects.MySettings.SavedSettings.config", "<SavedSettings><UpdateAddress>" & New Uri(UpdateFolder).AbsoluteUri & "</UpdateAddress></SavedSettings>")
 
         'Refused: the program ends without a main window
         Dim oThread As Threading.Thread = RunMain()
@@ -62,6 +67,7 @@ Public Class MainWindowFixture
         Ui(Sub() Form.Close())
         m_oUiThread.Join(30000)
         MDIForm = Nothing
+        Directory.Delete(UpdateFolder, True)
         For Each sFolder As String In m_aAppFolders
             If Directory.Exists(AppDir & sFolder) Then Directory.Delete(AppDir & sFolder, True)
         Next

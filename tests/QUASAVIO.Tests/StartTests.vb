@@ -11,6 +11,7 @@ Public Class StartTests
     <Fact>
     Public Sub StartShowsTheAgreementThenTheWindowWithTheTrialWarningAndTheSettings()
         Assert.False(m_oApp.RefusedStartOpenedMainWindow)
+        Assert.Equal(New Uri(MainWindowFixture.UpdateFolder).AbsoluteUri, MySettings.UpdateAddress)
         Assert.Equal(#12/15/2026#, MySettings.EULAModifiedDate)
         Assert.Contains("<EULAModifiedDate>2026-12-15", File.ReadAllText(MainWindowFixture.AppDir & "Settings/QUASAVIO.Objects.MySettings.SavedSettings.config"))
 

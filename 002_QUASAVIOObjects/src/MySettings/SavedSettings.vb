@@ -418,6 +418,10 @@ End Class
     Private m_iSilence_KeepMilliseconds_Start As Integer = 300
     Private m_iSilence_KeepMilliseconds_End As Integer = 300
     Private m_sSkinFolder As String = "QUASAVIODefault"
+    ''' <summary>
+    ''' Where new versions are published: VersionInfo/versioninfo.txt and &lt;version&gt;.zip.
+    ''' </summary>
+    Private m_sUpdateAddress As String = "http://www.recorder-updates.example/Recorder/"
     Private m_iPreviewStartSeconds As Integer = 10
     Private m_iPreviewEndSeconds As Integer = 10
 
@@ -563,6 +567,15 @@ End Class
         End Get
         Set(ByVal value As Integer)
             Me.m_iSilenceDetectionLevelEnd = value
+        End Set
+    End Property
+
+    Public Property UpdateAddress() As String
+        Get
+            Return Me.m_sUpdateAddress
+        End Get
+        Set(ByVal value As String)
+            Me.m_sUpdateAddress = value
         End Set
     End Property
 
