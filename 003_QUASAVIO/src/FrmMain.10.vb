@@ -197,13 +197,13 @@ Partial Public Class FrmMain
         Try
             LogToFile(" -")
             LogToFile("   TestVolumeControl_SetVolume - Volume: " & Volume)
-            If AURecorder.SetInputDeviceChannelVolume(SelectedDeviceID, SelectedChannelID, Volume) Then
+            If AURecorder.SetInputDeviceChannelVolume(iDeviceID, iChannelID, Volume) Then
                 LogToFile("   SetInputDeviceChannelVolume failed: " & GetLastAURecordedError())
                 Return False
             Else
                 LogToFile("   SetInputDeviceChannelVolume No Error")
 
-                Dim iCurrVol As Integer = AURecorder.GetInputDeviceChannelVolume(SelectedDeviceID, SelectedChannelID)
+                Dim iCurrVol As Integer = AURecorder.GetInputDeviceChannelVolume(iDeviceID, iChannelID)
 
                 LogToFile("   iCurrVol = " & iCurrVol)
                 LogToFile("   Volume = " & Volume)

@@ -102,6 +102,7 @@ Partial Public Class FrmMain
     ''' </summary>
     Private Sub Waveform_DeleteSelection_Callback(ByVal success As Boolean)
         Try
+            Prog_WaveFormAnalysis.Visible = False
             AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(False)
             AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetDisplayRange(0)
 

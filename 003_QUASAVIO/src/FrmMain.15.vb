@@ -413,7 +413,8 @@ Partial Public Class FrmMain
 
         Dim [oF] As New FileInfo(cPath)
         If [oF].Exists Then
-            Pic_Advert.Image = New Bitmap(cPath)
+            ' Read through a stream, since GDI+ under Mono does not map the path's backslashes
+            Pic_Advert.Image = New Bitmap(New MemoryStream(File.ReadAllBytes(cPath)))
         End If
     End Sub
 

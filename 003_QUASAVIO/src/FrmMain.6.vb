@@ -404,8 +404,8 @@ Partial Public Class FrmMain
 
     Private Sub Cmd_StopRecordingImmediately_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_StopRecordingImmediately.Click
         ' Immediately and normal stop both resume meter-only monitoring afterwards. They differ
-        ' only in the stop source they pass.
-        StopRecording(True, Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.StopImmediately))
+        ' only in the stop source they pass: a user stop skips the fade-out countdown.
+        StopRecording(True, Objects.AudioInfo.StopRecordingArgs.GetArgs(Objects.AudioInfo.StopRecordingArgs.eSourceOfStop.UserStop))
     End Sub
 
     Private Sub Cmd_StopRecording_Click(ByVal sender As Object, ByVal e As EventArgs) Handles Cmd_StopRecording.Click

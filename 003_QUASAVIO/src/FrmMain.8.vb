@@ -294,8 +294,8 @@ Partial Public Class FrmMain
                     If ConvertWAV_ApplyFadeIn(AuSoundEditor_Recording, FadeInCurveType, FadeInOutPercentage, m_iFadeScaleDesigner_FadeIn_Recording_Id) Then FadeEffectsApplied = True
                 End If
 
-                ' Fade-out is applied only when the stop arguments leave FadeOut at Default.
-                If FadeOutEnabled AndAlso Record.StopArguements.FadeOut = StopRecordingArgs.eDefaultOrBoolean.[Default] Then
+                ' Fade-out is applied only when the stop arguments resolved FadeOut to True.
+                If FadeOutEnabled AndAlso Record.StopArguements.FadeOut = StopRecordingArgs.eDefaultOrBoolean.[True] Then
                     LogToFile("   Fade-Out is being applied")
                     UserUpdate.Body = "Applying fade out ..."
                     PublicUpdMessage_RefreshChild(UserUpdate)

@@ -65,6 +65,7 @@ Partial Public Class FrmSettings
                                                  "You must select a valid path before closing this screen", UserControls.Msgbox.Core.eButtons.OKOnly, UserControls.Msgbox.Core.eImages.Warning, "Folder does not exist")
                         ' Only the first bad folder is reported. The form stays open and nothing
                         ' is saved until every active output type has an existing folder.
+                        Me.DialogResult = Windows.Forms.DialogResult.None
                         Exit Sub
                     End If
                 End If
@@ -76,6 +77,11 @@ Partial Public Class FrmSettings
                 ' example, in 60 and out 45 gives 60 >= 55, so out becomes 39 and the total is 99.
                 m_oCurrentSettings.FadeOutPerc = 100 - (m_oCurrentSettings.FadeInPerc + 1)
             End If
+
+            'Keep the recording device, channel and format the main window switched to meanwhile
+            m_oCurrentSettings.SelectedSoundCardDeviceID = SharedElements.Objects.MySettings.SelectedSoundCardDeviceID
+            m_oCurrentSettings.SelectedSoundCardChannelID = SharedElements.Objects.MySettings.SelectedSoundCardChannelID
+            m_oCurrentSettings.SelectedSoundCardFormatID = SharedElements.Objects.MySettings.SelectedSoundCardFormatID
 
             'Save settings
             SharedElements.Objects.MySettings = m_oCurrentSettings

@@ -18,9 +18,11 @@ Public Class UpdateTests
         File.Delete(MainWindowFixture.AppDir & "MP3PreApp.exe")
     End Sub
 
-    ' Runs the check as the main window's Load does, and waits until its thread has finished.
+    Private m_lLogStart As Long
+
+    ' Runs the check as the main window's Load does.
     Private Sub CheckForNewVersion()
-        File.Delete(LogPath)
+        m_lLogStart = If(File.Exists(LogPath), New FileInfo(LogPath).Length, 0)
         m_oApp.Ui(Sub() GetType(QUASAVIO.FrmMain).GetMethod("CheckForNewVersion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m_oApp.Form, Nothing))
     End Sub
 
@@ -29,6 +31,14 @@ Public Class UpdateTests
             Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "QUASAVIOLog.txt")
         End Get
     End Property
+
+    ' What the program logged since the check started, read without blocking its writes.
+    Private Function LogSinceCheck() As String
+        Using oStream As New FileStream(LogPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            oStream.Seek(m_lLogStart, SeekOrigin.Begin)
+            Return New StreamReader(oStream).ReadToEnd()
+        End Using
+    End Function
 
     Private Sub Publish(sVersion As String)
         Dim sPackage As String = Path.Combine(MainWindowFixture.UpdateFolder, "package")
@@ -64,9 +74,9 @@ Public Class UpdateTests
         For Each sVersion As String In New String() {"1.0", "0.9.9.9.9"}
             Publish(sVersion)
             CheckForNewVersion()
-            m_oApp.WaitFor(Function() File.Exists(LogPath) AndAlso File.ReadAllText(LogPath).Contains("Current Version: " & sVersion))
+            m_oApp.WaitFor(Function() LogSinceCheck().Contains("Current Version: " & sVersion))
             Threading.Thread.Sleep(500)
-            Assert.DoesNotContain("Upgrading", File.ReadAllText(LogPath))
+            Assert.DoesNotContain("Upgrading", LogSinceCheck())
             Assert.False(Directory.Exists(MainWindowFixture.AppDir & "Settings/VersionInfo/" & sVersion))
         Next
     End Sub

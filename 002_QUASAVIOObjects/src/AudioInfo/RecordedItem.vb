@@ -198,6 +198,7 @@ Namespace AudioInfo
             End If
         End Get
         Set(ByVal Value As String)
+            If Me.m_sFileSize = Value Then Exit Property
             Me.m_sFileSize = Value
             Me.NotifyPropertyChanged("FileSize")
         End Set

@@ -1,0 +1,155 @@
+' Waveform editing on File Details, through FrmMain as the program joins it: a WAV made with ffmpeg
+' is dropped on the history and its row selected, then View Waveform, height, zoom, the fades,
+' Delete Selection, Normalize and Save run by their buttons.
+<Collection("Main window")>
+Public Class WaveformTests
+    Implements IDisposable
+
+    Private ReadOnly m_oApp As MainWindowFixture
+    Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "QUASAVIOWaveform" & Guid.NewGuid().ToString("N"))
+
+    Public Sub New(oApp As MainWindowFixture)
+        m_oApp = oApp
+        Directory.CreateDirectory(m_sDir)
+    End Sub
+
+    Public Sub Dispose() Implements IDisposable.Dispose
+        m_oApp.Ui(Sub() m_oApp.Form.Cmd_ClearRecentlyRecorded.PerformClick())
+        Directory.Delete(m_sDir, True)
+    End Sub
+
+    <Fact>
+    Public Sub ViewWaveformEditAndSaveChangeTheFile()
+        Dim oItem As RecordedItem = LoadRecording("sine=f=440:d=14")
+        ViewWaveform()
+        With m_oApp.Form
+            Dim iWidth, iHeight As Integer
+            Dim oSettings As New AudioSoundEditor.WAVEFORM_ANALYZER_SETTINGS_2
+            m_oApp.Ui(Sub()
+                          Assert.Equal("Close Waveform", .Cmd_Editing_StartStop.Text)
+                          Assert.Equal(AudioSoundEditor.enumErrorCodes.ERROR_NO_ERROR, .AuSoundEditor_Editing.DisplayWaveformAnalyzer.GetDisplayWidth(iWidth, iHeight))
+                          .Trackbar_WaveformHeight.Value = 150
+                          .AuSoundEditor_Editing.DisplayWaveformAnalyzer.GetGraphicalSettings2(oSettings)
+                          .Cmd_Editing_ZoomIn.PerformClick()
+                          Assert.True(.Cmd_Editing_ZoomOut.Enabled AndAlso .Cmd_Editing_Zoom1_1.Enabled)
+                          .Cmd_Editing_ZoomOut.PerformClick()
+                          Assert.False(.Cmd_Editing_ZoomOut.Enabled OrElse .Cmd_Editing_Zoom1_1.Enabled)
+                          .Cmd_Editing_ZoomIn.PerformClick()
+                          .Cmd_Editing_Zoom1_1.PerformClick()
+                          Assert.False(.Cmd_Editing_ZoomOut.Enabled OrElse .Cmd_Editing_Zoom1_1.Enabled)
+                      End Sub)
+            Assert.True(iWidth > 50 AndAlso iHeight > 50)
+            Assert.Equal(1.5F, oSettings.fVerticalZoomFactor)
+
+            Edit(Sub() .Cmd_Editing_WaveFormFade_Start.PerformClick())
+            Edit(Sub() .Cmd_Editing_WaveFormFade_End.PerformClick())
+            Edit(Sub()
+                     .AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(True, 6000, 8000)
+                     .Cmd_Editing_WaveFormFade_DelSelection.PerformClick()
+                 End Sub)
+            Edit(Sub() .Cmd_Editing_WaveFormFade_Normalize.PerformClick())
+            Edit(Sub() .Cmd_Editing_SaveAs.PerformClick())
+            m_oApp.WaitFor(Function() .Grid_RecentlyRecorded.Enabled)
+
+            'Faded in from silence over 5 s and out to silence over the last 5 s; 2 s cut; normalised
+            Assert.Equal(12.0, WavPeak(oItem.Path, 0, 0), 1)
+            Assert.True(WavPeak(oItem.Path, 0, 50) < 0.01)
+            Assert.InRange(WavPeak(oItem.Path, 2400, 2600), 0.2, 0.8)
+            Assert.True(WavPeak(oItem.Path, 5000, 6000) > 0.99)
+            Assert.True(WavPeak(oItem.Path, 11920, 12000) < 0.01)
+        End With
+        CloseWaveform()
+    End Sub
+
+    <Fact>
+    Public Sub AnExpiredTrialRefusesTheWaveformAndLeavesTheDetailsShown()
+        LoadRecording("sine=f=440:d=2")
+        Dim sPrompt As String = Nothing
+        MP3StudioV3.HSCommon.Manager.IsValidForTests = False
+        Try
+            m_oApp.Ui(Sub() m_oApp.Form.BeginInvoke(Sub() m_oApp.Form.Cmd_Editing_StartStop.PerformClick()))
+            MainWindowFixture.AnswerDialog(Of QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm)(
+                Sub(m)
+                    sPrompt = m.Controls("Lbl_Prompt").Text
+                    m.AcceptButton.PerformClick()
+                End Sub)
+        Finally
+            MP3StudioV3.HSCommon.Manager.IsValidForTests = True
+        End Try
+        Assert.Equal("You cannot use this feature after your trial has expired", sPrompt)
+        Assert.True(m_oApp.Ui(Function() m_oApp.Form.Recording_FileInfo.Visible AndAlso Not m_oApp.Form.Panel_Editing.Visible))
+    End Sub
+
+    <Fact>
+    Public Sub ZoomInShowsTheSelectionAndNormalizeWithoutOneTakesTheWholeSound()
+        Dim oItem As RecordedItem = LoadRecording("sine=f=440:d=4")
+        ViewWaveform()
+        With m_oApp.Form
+            m_oApp.Ui(Sub()
+                          .AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(True, 1000, 1000)
+                          Assert.False(.Cmd_Editing_WaveFormFade_DelSelection.Enabled)
+                          .AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(True, 1000, 2000)
+                          Assert.True(.Cmd_Editing_WaveFormFade_DelSelection.Enabled)
+                          .Cmd_Editing_ZoomIn.PerformClick()
+                          Assert.True(.Cmd_Editing_Zoom1_1.Enabled)
+                          .AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(False)
+                      End Sub)
+            Edit(Sub() .Cmd_Editing_WaveFormFade_Normalize.PerformClick())
+            Edit(Sub() .Cmd_Editing_SaveAs.PerformClick())
+            m_oApp.WaitFor(Function() .Grid_RecentlyRecorded.Enabled)
+            Assert.True(WavPeak(oItem.Path, 0, 100) > 0.99 AndAlso WavPeak(oItem.Path, 3900, 4000) > 0.99)
+        End With
+        CloseWaveform()
+    End Sub
+
+    ''' <summary>Makes a stereo WAV from an ffmpeg source, drops it on the history, selects its row and shows File Details.</summary>
+    Private Function LoadRecording(sSource As String) As RecordedItem
+        Dim sPath As String = Path.Combine(m_sDir, Guid.NewGuid().ToString("N") & ".wav")
+        Using oFfmpeg As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -f lavfi -i " & sSource & " -ac 2 " & sPath) With {.UseShellExecute = False})
+            oFfmpeg.WaitForExit()
+        End Using
+        With m_oApp.Form
+            m_oApp.Ui(Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(.Grid_RecentlyRecorded,
+                          {New DragEventArgs(New DataObject(DataFormats.FileDrop, {sPath}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)}))
+            Dim oRow As Infragistics.Win.UltraWinGrid.UltraGridRow = Nothing
+            m_oApp.WaitFor(Function()
+                               oRow = .Grid_RecentlyRecorded.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).FirstOrDefault(Function(r) CType(r.ListObject, RecordedItem).Path = sPath)
+                               Return oRow IsNot Nothing
+                           End Function)
+            m_oApp.Ui(Sub() .Grid_RecentlyRecorded.ActiveRow = oRow)
+            m_oApp.WaitFor(Function() .Tab_FileDetails.Tab.Text.StartsWith(Path.GetFileNameWithoutExtension(sPath)) AndAlso Not .Panel_IsLoading.Visible)
+            m_oApp.Ui(Sub() .TabControl_Main.SelectedTab = .Tab_FileDetails.Tab)
+            Return CType(oRow.ListObject, RecordedItem)
+        End With
+    End Function
+
+    Private Sub ViewWaveform()
+        m_oApp.Ui(Sub() m_oApp.Form.Cmd_Editing_StartStop.PerformClick())
+        m_oApp.WaitFor(Function() m_oApp.Form.Cmd_Editing_StartStop.Enabled AndAlso m_oApp.Form.Panel_EditingOptions.Enabled)
+    End Sub
+
+    Private Sub CloseWaveform()
+        m_oApp.Ui(Sub() m_oApp.Form.Cmd_Editing_StartStop.PerformClick())
+        m_oApp.WaitFor(Function() m_oApp.Form.Cmd_Editing_StartStop.Text = "View Waveform" AndAlso Not m_oApp.Form.Panel_IsLoading.Visible)
+    End Sub
+
+    ''' <summary>Runs an edit on the program's thread and waits until its progress bar is gone.</summary>
+    Private Sub Edit(oAction As Action)
+        m_oApp.Ui(oAction)
+        m_oApp.WaitFor(Function() Not m_oApp.Form.Prog_WaveFormAnalysis.Visible)
+    End Sub
+
+    ''' <summary>The highest level (0..1) of a 16-bit WAV from iFromMs to iToMs; with both 0, its length in seconds.</summary>
+    Private Shared Function WavPeak(sPath As String, iFromMs As Integer, iToMs As Integer) As Double
+        Dim aBytes() As Byte = File.ReadAllBytes(sPath)
+        Dim iData As Integer = Text.Encoding.ASCII.GetString(aBytes, 0, 200).IndexOf("data") + 8
+        Dim iFrame As Integer = BitConverter.ToInt16(aBytes, 22) * 2
+        Dim iRate As Integer = BitConverter.ToInt32(aBytes, 24)
+        If iToMs = 0 Then Return (aBytes.Length - iData) / iFrame / iRate
+        Dim iPeak As Integer = 0
+        For i As Integer = iData + CInt(CLng(iFromMs) * iRate \ 1000) * iFrame To Math.Min(aBytes.Length, iData + CInt(CLng(iToMs) * iRate \ 1000) * iFrame) - 2 Step 2
+            iPeak = Math.Max(iPeak, Math.Abs(CInt(BitConverter.ToInt16(aBytes, i))))
+        Next
+        Return iPeak / 32767
+    End Function
+End Class
