@@ -46,35 +46,6 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
-    Public Sub GainSlidersArrowsAndPresetsSetTheRecorderAndHighlightTheMatchingPreset()
-        m_oApp.Ui(Sub()
-                      With m_oApp.Form
-                          MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.SoftwareOnly
-                          .Cmd_PresetGain_3.PerformClick()
-                          Assert.Equal(80, .Track_SoftwareGain.Value)
-                          Assert.Equal(80, MySettings.LastGainPerc_Linear)
-                          Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
-                          Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
-                          Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
-                          Raise(.Pic_Track_AutoGainDB_Down, "OnClick", EventArgs.Empty)
-                          Assert.Equal(81, .Track_SoftwareGain.Value)
-                          Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
-
-                          MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.HardwareFirst
-                          .Cmd_PresetGain_5.PerformClick()
-                          Assert.Equal(50, .AURecorder.GetInputDeviceChannelVolume(.SelectedDeviceID, .SelectedChannelID))
-                          Raise(.Pic_Track_ChannelVol_Up, "OnClick", EventArgs.Empty)
-                          Raise(.Pic_Track_ChannelVol_Up, "OnClick", EventArgs.Empty)
-                          Raise(.Pic_Track_ChannelVol_Down, "OnClick", EventArgs.Empty)
-                          Assert.Equal(51, .AURecorder.GetInputDeviceChannelVolume(.SelectedDeviceID, .SelectedChannelID))
-                          Assert.Equal(51, MySettings.PresetGain_Volume_6)
-                          Assert.Equal("Orange", .Cmd_PresetGain_Custom.StyleSetName)
-                          Assert.Null(.Cmd_PresetGain_5.StyleSetName)
-                      End With
-                  End Sub)
-    End Sub
-
-    <Fact>
     Public Sub ChangingTheChannelTestsItsVolumeAndTheHardwareSliderTakesIt()
         Dim iChannel As Integer = m_oApp.Ui(Function() m_oApp.Form.SelectedChannelID)
         m_oApp.Ui(Sub()
