@@ -46,6 +46,14 @@ Public Class MainWindowFixture
         'Accepted, with /NewVer
         m_oUiThread = RunMain("/NewVer", "9.9")
         AnswerDialog(Of QUASAVIO.FrmEULA)(Sub(f) f.Cmd_Accept.PerformClick())
+        'Read once the dialog's Load has finished (it clears m_bIsLoading last)
+        Dim oLoading As Reflection.FieldInfo = GetType(QUASAVIO.FrmSettings).GetField("m_bIsLoading", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance)
+        Dim bLoading As Boolean = True
+        For i As Integer = 1 To 100
+            AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f) bLoading = CBool(oLoading.GetValue(f)))
+            If Not bLoading Then Exit For
+            Threading.Thread.Sleep(100)
+        Next
         AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f)
                                                    SettingsTabAtStart = f.TabControl_Main.SelectedTab.Text
                                                    For Each oItem As Updates.UpdateUserItem In PublicUpdateColl
