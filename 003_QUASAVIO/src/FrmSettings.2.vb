@@ -25,6 +25,9 @@ Partial Public Class FrmSettings
             Lbl_VersionInfo.Text = CurrentVersion
 
             If IsRegistration = True Then TabControl_Main.SelectedTab = Tab_AboutUs.Tab
+
+            ' Save Changes closes the form itself once the folders are checked, so a refused save leaves it open
+            Cmd_Close.DialogResult = Windows.Forms.DialogResult.None
         Catch ex As System.Exception
             RaiseQuickError(ex)
         Finally
@@ -65,7 +68,6 @@ Partial Public Class FrmSettings
                                                  "You must select a valid path before closing this screen", UserControls.Msgbox.Core.eButtons.OKOnly, UserControls.Msgbox.Core.eImages.Warning, "Folder does not exist")
                         ' Only the first bad folder is reported. The form stays open and nothing
                         ' is saved until every active output type has an existing folder.
-                        Me.DialogResult = Windows.Forms.DialogResult.None
                         Exit Sub
                     End If
                 End If

@@ -46,6 +46,35 @@ Public Class MainWindowTests
     End Function
 
     <Fact>
+    Public Sub GainSlidersArrowsAndPresetsSetTheRecorderAndHighlightTheMatchingPreset()
+        m_oApp.Ui(Sub()
+                      With m_oApp.Form
+                          MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.SoftwareOnly
+                          .Cmd_PresetGain_3.PerformClick()
+                          Assert.Equal(80, .Track_SoftwareGain.Value)
+                          Assert.Equal(80, MySettings.LastGainPerc_Linear)
+                          Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
+                          Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
+                          Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
+                          Raise(.Pic_Track_AutoGainDB_Down, "OnClick", EventArgs.Empty)
+                          Assert.Equal(81, .Track_SoftwareGain.Value)
+                          Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
+
+                          MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.HardwareFirst
+                          .Cmd_PresetGain_5.PerformClick()
+                          Assert.Equal(50, .AURecorder.GetInputDeviceChannelVolume(.SelectedDeviceID, .SelectedChannelID))
+                          Raise(.Pic_Track_ChannelVol_Up, "OnClick", EventArgs.Empty)
+                          Raise(.Pic_Track_ChannelVol_Up, "OnClick", EventArgs.Empty)
+                          Raise(.Pic_Track_ChannelVol_Down, "OnClick", EventArgs.Empty)
+                          Assert.Equal(51, .AURecorder.GetInputDeviceChannelVolume(.SelectedDeviceID, .SelectedChannelID))
+                          Assert.Equal(51, MySettings.PresetGain_Volume_6)
+                          Assert.Equal("Orange", .Cmd_PresetGain_Custom.StyleSetName)
+                          Assert.Null(.Cmd_PresetGain_5.StyleSetName)
+                      End With
+                  End Sub)
+    End Sub
+
+    <Fact>
     Public Sub ChangingTheChannelTestsItsVolumeAndTheHardwareSliderTakesIt()
         Dim iChannel As Integer = m_oApp.Ui(Function() m_oApp.Form.SelectedChannelID)
         m_oApp.Ui(Sub()
@@ -156,6 +185,52 @@ Public Class MainWindowTests
         Assert.Equal(sRenamed, oItem.Path)
     End Sub
 
+    <Fact>
+    Public Sub PlaybackPlaysPausesStepsSeeksPreviewsAndStops()
+        Dim sWav As String = MakeSound("long.wav", "sine=frequency=440:duration=40")
+        DropFiles({sWav}, sWav)
+        SelectRow(sWav)
+        MySettings.Playback_SmallSkip = 2
+        MySettings.Playback_LargeSkip = 20
+        With m_oApp.Form
+            m_oApp.Ui(Sub() .Cmd_Playback_Play.PerformClick())
+            m_oApp.WaitFor(Function() .Cmd_Playback_Pause.Visible AndAlso .TrackBar_Playback.Value > 0)
+            m_oApp.Ui(Sub() .Cmd_Playback_Pause.PerformClick())
+            m_oApp.WaitFor(Function() .Cmd_Playback_Play.Visible AndAlso .Cmd_Playback_StepForw30.Enabled)
+            m_oApp.Ui(Sub()
+                          .Cmd_Playback_StepForw30.PerformClick()
+                          Assert.Equal(20000, .AuDjStudio.GetCurrentPos())
+                          .Cmd_Playback_StepBack5.PerformClick()
+                          Assert.Equal(18000, .AuDjStudio.GetCurrentPos())
+                          Assert.Equal(18000, .TrackBar_Playback.Value)
+                          Assert.EndsWith("00:22", .Lbl_Playback_TotalLen.Text)
+                          Raise(.Lbl_Playback_TotalLen, "OnClick", EventArgs.Empty)
+                          .Cmd_Playback_StepForw5.PerformClick()
+                          Assert.EndsWith("00:40", .Lbl_Playback_TotalLen.Text)
+                          Raise(.TrackBar_Playback, "OnMouseDown", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                          .TrackBar_Playback.Value = 30000
+                          Raise(.TrackBar_Playback, "OnMouseUp", New MouseEventArgs(MouseButtons.Left, 1, 0, 0, 0))
+                          Assert.Equal(30000, .AuDjStudio.GetCurrentPos())
+                          .Cmd_Playback_Play.PerformClick()
+                      End Sub)
+            m_oApp.WaitFor(Function() .Cmd_Playback_Pause.Visible AndAlso GetMeterDecibels() > -30)
+            m_oApp.Ui(Sub() .Cmd_Playback_Stop.PerformClick())
+            m_oApp.WaitFor(Function() .Cmd_Playback_Play.Visible AndAlso Not .Cmd_Playback_Stop.Enabled)
+
+            'Preview: the start, then the end, with the volume faded between them
+            MySettings.PreviewStartSeconds = 2
+            MySettings.PreviewEndSeconds = 3
+            m_oApp.Ui(Sub() .Cmd_Playback_Preview.PerformClick())
+            m_oApp.WaitFor(Function() .AuDjStudio.GetCurrentPos() > 37000)
+            m_oApp.Ui(Sub()
+                          Assert.True(.Cmd_Playback_Preview.IsSelected)
+                          Assert.False(.Cmd_Playback_StepForw5.Enabled)
+                          .Cmd_Playback_Preview.PerformClick()
+                      End Sub)
+            m_oApp.WaitFor(Function() Not .Cmd_Playback_Preview.IsSelected AndAlso .Cmd_Playback_Play.Visible)
+        End With
+    End Sub
+
     Private Function GetMeterDecibels() As Integer
         Return CInt(GetType(HTFRVUMeterSkinnable).GetField("m_iDecibelsLeft", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).GetValue(m_oApp.Form.HTFRVUMeterSkinOUT))
     End Function
@@ -219,7 +294,7 @@ Public Class MainWindowTests
                           File.AppendAllText(sLog, "Advert test" & Environment.NewLine)
                           Raise(m_oApp.Form.Pic_Advert, "OnClick", EventArgs.Empty)
                       End Sub)
-            Dim sAfter As String = m_oApp.Ui(Function() File.ReadAllText(sLog))
+            Dim sAfter As String = File.ReadAllText(sLog)
             Assert.Contains("Pic_Advert_Click", sAfter.Substring(sAfter.LastIndexOf("Advert test")))
         Finally
             Directory.Delete(Path.GetDirectoryName(sImage), True)
