@@ -49,6 +49,8 @@ Public Class MainWindowTests
     Public Sub GainSlidersArrowsAndPresetsSetTheRecorderAndHighlightTheMatchingPreset()
         m_oApp.Ui(Sub()
                       With m_oApp.Form
+                          Dim iSoftware As Integer = .Track_SoftwareGain.Value, iHardware As Integer = .Track_HardwareGain.Value, iTarget As Integer = MySettings.GainAdjustmentTarget
+                          Try
                           MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.SoftwareOnly
                           .Cmd_PresetGain_3.PerformClick()
                           Assert.Equal(80, .Track_SoftwareGain.Value)
@@ -70,6 +72,12 @@ Public Class MainWindowTests
                           Assert.Equal(51, MySettings.PresetGain_Volume_6)
                           Assert.Equal("Orange", .Cmd_PresetGain_Custom.StyleSetName)
                           Assert.Null(.Cmd_PresetGain_5.StyleSetName)
+                          Finally
+                              'The recording tests record at the gains the program starts with
+                              .Track_SoftwareGain.Value = iSoftware
+                              .Track_HardwareGain.Value = iHardware
+                              MySettings.GainAdjustmentTarget = iTarget
+                          End Try
                       End With
                   End Sub)
     End Sub

@@ -153,6 +153,12 @@ Namespace Infragistics.Win.UltraWinEditors
             If MyBase.SelectedIndex = -1 Then RaiseEvent ValueChanged(Me, EventArgs.Empty)
         End Sub
 
+        ' Mono's Binding constructor drops formattingEnabled, so a value the bound property can't take
+        ' (no item, into an Integer) would throw out of the binding instead of being reported by it.
+        Public Sub New()
+            AddHandler DataBindings.CollectionChanged, Sub(s As Object, e As CollectionChangeEventArgs) If e.Action = CollectionChangeAction.Add Then DirectCast(e.Element, Binding).FormattingEnabled = True
+        End Sub
+
         Public Sub BeginInit() Implements ISupportInitialize.BeginInit
         End Sub
 

@@ -147,6 +147,10 @@ Namespace Infragistics.Win.UltraWinGrid
         End Sub
 
         Public Sub Refresh(ByVal action As RefreshRow)
+            If Grid.InvokeRequired Then
+                Grid.Invoke(New Action(Of RefreshRow)(AddressOf Refresh), action)
+                Return
+            End If
             If action = RefreshRow.FireInitializeRow Then Grid.FireInitializeRow(Me, True)
             If Index >= 0 Then Grid.InvalidateRow(Index)
         End Sub

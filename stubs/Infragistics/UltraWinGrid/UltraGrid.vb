@@ -61,6 +61,7 @@ Namespace Infragistics.Win.UltraWinGrid
         Private m_bLayoutPending As Boolean
         Private m_iActiveRowIndex As Integer = -1
         Private m_oFollowedList As IBindingList
+        Private m_oDataSource As Object
         Private ReadOnly m_oDropDown As New ContextMenuStrip
 
         Public Event InitializeLayout As EventHandler(Of InitializeLayoutEventArgs)
@@ -108,11 +109,12 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Public Shadows Property DataSource() As Object
             Get
-                Return MyBase.DataSource
+                Return m_oDataSource
             End Get
             Set(ByVal value As Object)
                 m_bLayoutPending = True
-                MyBase.DataSource = value
+                m_oDataSource = value
+                MyBase.DataSource = If(TypeOf value Is IBindingList, New ListOnGridThread(Me, value), value)
                 ' A grid already on a form has its columns now; one not yet on a form gets them
                 ' with its binding context, and DataBindingComplete follows.
                 If Columns.Count > 0 Then FinishBinding()
@@ -151,6 +153,28 @@ Namespace Infragistics.Win.UltraWinGrid
                 FireInitializeRow(oRow, False)
             Next
         End Sub
+
+        ' The grid hears its list's changes through this, on its own thread. The program changes its
+        ' lists from worker threads; Windows hands that on to the window's thread, Mono's X11 driver
+        ' waits for it there and hangs.
+        Private Class ListOnGridThread
+            Inherits BindingSource
+
+            Private ReadOnly m_oGrid As UltraGrid
+
+            Public Sub New(ByVal oGrid As UltraGrid, ByVal oList As Object)
+                m_oGrid = oGrid
+                DataSource = oList
+            End Sub
+
+            Protected Overrides Sub OnListChanged(ByVal e As ListChangedEventArgs)
+                If m_oGrid IsNot Nothing AndAlso m_oGrid.InvokeRequired Then
+                    m_oGrid.Invoke(New Action(Of ListChangedEventArgs)(AddressOf OnListChanged), e)
+                Else
+                    MyBase.OnListChanged(e)
+                End If
+            End Sub
+        End Class
 
         ' Listens to the bound list after the grid itself does, to see the rows its changes made.
         Private Sub FollowList(ByVal oList As Object)
