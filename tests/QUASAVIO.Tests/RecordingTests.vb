@@ -226,7 +226,7 @@ Public Class RecordingTests
     End Sub
 
     <Fact>
-    Public Sub ATakeIsRefusedWithoutALicence()
+    Public Sub ATakeIsRefusedWithoutALicenceOrWhenShorterThanTheSetting()
         SetInput(0, 10, 0, 0.5)
         MP3StudioV3.HSCommon.Manager.IsValidForTests = False
         Try
@@ -238,6 +238,13 @@ Public Class RecordingTests
         Finally
             MP3StudioV3.HSCommon.Manager.IsValidForTests = True
         End Try
+
+        MySettings.IgnoreRecordingsUnderXSecs = 5
+        Dim sShort As String = StartTake()
+        m_oApp.WaitFor(Function() m_oApp.Form.Lbl_RecordingLength.Text = "00:00:01")
+        m_oApp.Ui(Sub() m_oApp.Form.Cmd_StopRecordingImmediately.PerformClick())
+        Assert.Empty(Outputs(sShort))
+        Assert.Contains(Messages(), Function(s) s.EndsWith("Completed: Recording was ignored as media was too short"))
     End Sub
 
     <Fact>

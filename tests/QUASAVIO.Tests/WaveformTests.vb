@@ -50,6 +50,8 @@ Public Class WaveformTests
             Edit(Sub() .Cmd_Editing_WaveFormFade_Normalize.PerformClick())
             Edit(Sub() .Cmd_Editing_SaveAs.PerformClick())
             m_oApp.WaitFor(Function() .Grid_RecentlyRecorded.Enabled)
+            'The history and the player take the new length
+            m_oApp.WaitFor(Function() oItem.Length = "00:00:12" AndAlso Math.Abs(.AuDjStudio.GetSoundDuration(0) - 12000) < 50)
 
             'Faded in from silence over 5 s and out to silence over the last 5 s; 2 s cut; normalised
             Assert.Equal(12.0, WavPeak(oItem.Path, 0, 0), 1)
