@@ -302,7 +302,7 @@ Public Class MainWindowTests
                           File.AppendAllText(sLog, "Advert test" & Environment.NewLine)
                           Raise(m_oApp.Form.Pic_Advert, "OnClick", EventArgs.Empty)
                       End Sub)
-            Dim sAfter As String = File.ReadAllText(sLog)
+            Dim sAfter As String = m_oApp.Ui(Function() File.ReadAllText(sLog))
             Assert.Contains("Pic_Advert_Click", sAfter.Substring(sAfter.LastIndexOf("Advert test")))
         Finally
             Directory.Delete(Path.GetDirectoryName(sImage), True)
