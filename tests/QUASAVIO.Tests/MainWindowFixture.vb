@@ -142,3 +142,38 @@ Public Class MainWindowFixture
         Loop
     End Sub
 End Class
+
+''' <summary>What the test classes of the main window share: the running program, a user's events on its controls and its log.</summary>
+Public MustInherit Class MainWindowTestBase
+
+    Protected ReadOnly m_oApp As MainWindowFixture
+    Protected Shared ReadOnly LogPath As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "QUASAVIOLog.txt")
+
+    Protected Sub New(oApp As MainWindowFixture)
+        m_oApp = oApp
+    End Sub
+
+    ''' <summary>Calls a control's protected event method (OnClick, OnKeyDown, ...) as Windows Forms does for a user.</summary>
+    Protected Shared Sub Raise(oControl As Control, sMethod As String, oArgs As EventArgs)
+        oControl.GetType().GetMethod(sMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {oArgs.GetType()}, Nothing).Invoke(oControl, {oArgs})
+    End Sub
+
+    ''' <summary>Waits for the program's message box, presses its OK button and returns its prompt.</summary>
+    Protected Shared Function AnswerMessageBox() As String
+        Dim sPrompt As String = Nothing
+        MainWindowFixture.AnswerDialog(Of QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm)(
+            Sub(m)
+                sPrompt = m.Controls("Lbl_Prompt").Text
+                m.AcceptButton.PerformClick()
+            End Sub)
+        Return sPrompt
+    End Function
+
+    ''' <summary>What the program logged after its first lStart bytes, read without blocking its writes.</summary>
+    Protected Shared Function LogSince(lStart As Long) As String
+        Using oStream As New FileStream(LogPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
+            oStream.Seek(lStart, SeekOrigin.Begin)
+            Return New StreamReader(oStream).ReadToEnd()
+        End Using
+    End Function
+End Class

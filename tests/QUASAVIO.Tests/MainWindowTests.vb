@@ -1,15 +1,12 @@
-' The main window's gain, history, file details, playback, message, skin and advert jobs, run
-' through FrmMain's own handlers by its controls. Recordings reach the history through the
-' program's drop handler, from sound files made with ffmpeg in a folder of the test's own.
-<Collection("Main window")>
-Public Class MainWindowTests
+''' <summary>Test classes that put sound files of their own on the history: a folder for them, and the list cleared afterwards.</summary>
+Public MustInherit Class HistoryTestBase
+    Inherits MainWindowTestBase
     Implements IDisposable
 
-    Private ReadOnly m_oApp As MainWindowFixture
-    Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "QUASAVIOMainWindow" & Guid.NewGuid().ToString("N"))
+    Protected ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "QUASAVIOHistory" & Guid.NewGuid().ToString("N"))
 
-    Public Sub New(oApp As MainWindowFixture)
-        m_oApp = oApp
+    Protected Sub New(oApp As MainWindowFixture)
+        MyBase.New(oApp)
         Directory.CreateDirectory(m_sDir)
     End Sub
 
@@ -18,12 +15,7 @@ Public Class MainWindowTests
         Directory.Delete(m_sDir, True)
     End Sub
 
-    ''' <summary>Calls a control's protected event method (OnClick, OnKeyDown, ...) as Windows Forms does for a user.</summary>
-    Private Shared Sub Raise(oControl As Control, sMethod As String, oArgs As EventArgs)
-        oControl.GetType().GetMethod(sMethod, Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic, Nothing, {oArgs.GetType()}, Nothing).Invoke(oControl, {oArgs})
-    End Sub
-
-    Private Function MakeSound(sName As String, Optional sFilter As String = "sine=frequency=440:duration=3") As String
+    Protected Function MakeSound(sName As String, Optional sFilter As String = "sine=frequency=440:duration=3") As String
         Dim sFile As String = Path.Combine(m_sDir, sName)
         Using oProcess As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-loglevel error -y -f lavfi -i """ & sFilter & """ -ac 2 """ & sFile & """") With {.UseShellExecute = False})
             oProcess.WaitForExit()
@@ -32,18 +24,30 @@ Public Class MainWindowTests
     End Function
 
     ''' <summary>Drops the files on the history grid and waits until the expected ones are listed.</summary>
-    Private Sub DropFiles(aExpected() As String, ParamArray aFiles() As String)
+    Protected Sub DropFiles(aExpected() As String, ParamArray aFiles() As String)
         m_oApp.Ui(Sub() Raise(m_oApp.Form.Grid_RecentlyRecorded, "OnDragDrop", New DragEventArgs(New DataObject(DataFormats.FileDrop, aFiles), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)))
         m_oApp.WaitFor(Function() aExpected.All(Function(s) RecentlyRecorded.Exists(s)) AndAlso m_oApp.Form.Grid_RecentlyRecorded.Rows.Count = RecentlyRecorded.Count)
     End Sub
 
     ''' <summary>Activates the row of the file as a click does and waits for the player and File Details.</summary>
-    Private Function SelectRow(sFile As String) As Infragistics.Win.UltraWinGrid.UltraGridRow
+    Protected Function SelectRow(sFile As String) As Infragistics.Win.UltraWinGrid.UltraGridRow
         Dim oRow As Infragistics.Win.UltraWinGrid.UltraGridRow = m_oApp.Ui(Function() m_oApp.Form.Grid_RecentlyRecorded.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) DirectCast(r.ListObject, RecordedItem).Path = sFile))
         m_oApp.Ui(Sub() m_oApp.Form.Grid_RecentlyRecorded.ActiveRow = oRow)
         m_oApp.WaitFor(Function() m_oApp.Form.Recording_FileInfo.RecordedItem Is oRow.ListObject AndAlso m_oApp.Form.Panel_Playback.Enabled AndAlso m_oApp.Form.Cmd_Playback_Play.Enabled)
         Return oRow
     End Function
+End Class
+
+' The main window's gain, history, file details, playback, message, skin and advert jobs, run
+' through FrmMain's own handlers by its controls. Recordings reach the history through the
+' program's drop handler, from sound files made with ffmpeg in a folder of the test's own.
+<Collection("Main window")>
+Public Class MainWindowTests
+    Inherits HistoryTestBase
+
+    Public Sub New(oApp As MainWindowFixture)
+        MyBase.New(oApp)
+    End Sub
 
     <Fact>
     Public Sub GainSlidersArrowsAndPresetsSetTheRecorderAndHighlightTheMatchingPreset()
@@ -255,7 +259,7 @@ Public Class MainWindowTests
                   End Sub)
         MainWindowFixture.AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f) f.Close())
         m_oApp.Ui(Sub()
-                      m_oApp.Form.Link_Updates_Clear.GetType().GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m_oApp.Form.Link_Updates_Clear, {New LinkLabelLinkClickedEventArgs(m_oApp.Form.Link_Updates_Clear.Links(0))})
+                      Raise(m_oApp.Form.Link_Updates_Clear, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(m_oApp.Form.Link_Updates_Clear.Links(0)))
                       Assert.Equal(0, m_oApp.Form.Grid_Updates.Rows.Count)
                   End Sub)
     End Sub
@@ -294,15 +298,14 @@ Public Class MainWindowTests
         Using oBitmap As New Bitmap(4, 4)
             oBitmap.Save(sImage, Imaging.ImageFormat.Png)
         End Using
-        Dim sLog As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "QUASAVIOLog.txt")
         Try
             m_oApp.Ui(Sub()
                           m_oApp.Form.RefreshBanners()
                           Assert.NotNull(m_oApp.Form.Pic_Advert.Image)
-                          File.AppendAllText(sLog, "Advert test" & Environment.NewLine)
+                          File.AppendAllText(LogPath, "Advert test" & Environment.NewLine)
                           Raise(m_oApp.Form.Pic_Advert, "OnClick", EventArgs.Empty)
                       End Sub)
-            Dim sAfter As String = m_oApp.Ui(Function() File.ReadAllText(sLog))
+            Dim sAfter As String = m_oApp.Ui(Function() File.ReadAllText(LogPath))
             Assert.Contains("Pic_Advert_Click", sAfter.Substring(sAfter.LastIndexOf("Advert test")))
         Finally
             Directory.Delete(Path.GetDirectoryName(sImage), True)

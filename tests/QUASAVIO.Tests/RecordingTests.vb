@@ -3,14 +3,14 @@
 ' stand-in reads QUASAVIO_INPUT_WAV each time it (re)starts, so each test sets it to a WAV of its own.
 <Collection("Main window")>
 Public Class RecordingTests
+    Inherits MainWindowTestBase
     Implements IDisposable
 
-    Private ReadOnly m_oApp As MainWindowFixture
     Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "recording_" & Guid.NewGuid().ToString("N"))
     Private ReadOnly m_oSettings As SavedSettings = MySettings
 
     Public Sub New(oApp As MainWindowFixture)
-        m_oApp = oApp
+        MyBase.New(oApp)
         'Ready once the first device's channel is chosen and the buttons can be clicked
         m_oApp.WaitFor(Function() m_oApp.Form.SelectedChannelID > -1 AndAlso m_oApp.Form.Cmd_StartRecording.CanSelect)
         Directory.CreateDirectory(m_sDir)
@@ -132,7 +132,7 @@ Public Class RecordingTests
                       End Sub)
             Threading.Thread.Sleep(1000)
             Assert.NotEqual("-", m_oApp.Ui(Function() m_oApp.Form.Lbl_ClipCountIN.Text))
-            m_oApp.Ui(Sub() GetType(Control).GetMethod("OnClick", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m_oApp.Form.Lbl_ClipCountOUT, {EventArgs.Empty}))
+            m_oApp.Ui(Sub() Raise(m_oApp.Form.Lbl_ClipCountOUT, "OnClick", EventArgs.Empty))
             Threading.Thread.Sleep(500)
             Assert.Equal("-", m_oApp.Ui(Function() m_oApp.Form.Lbl_ClipCountIN.Text))
             Assert.Equal("-", m_oApp.Ui(Function() m_oApp.Form.Lbl_ClipCountOUT.Text))
@@ -202,7 +202,7 @@ Public Class RecordingTests
         LastRecordedItem = RecordedItem.GetNewRecordedItem(Path.Combine(m_sDir, "last.wav"))
         LastRecordedItem.Artist = "Artist" : LastRecordedItem.Title = "Song" : LastRecordedItem.Album = "Album"
         Dim sTemp As String = StartTake()
-        m_oApp.Ui(Sub() GetType(LinkLabel).GetMethod("OnLinkClicked", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(m_oApp.Form.Recording_RecordingInfo.Controls.Find("Link_MoreInfo_CopyFromLast", True)(0), {New LinkLabelLinkClickedEventArgs(Nothing)}))
+        m_oApp.Ui(Sub() Raise(m_oApp.Form.Recording_RecordingInfo.Controls.Find("Link_MoreInfo_CopyFromLast", True)(0), "OnLinkClicked", New LinkLabelLinkClickedEventArgs(Nothing)))
         m_oApp.WaitFor(Function() m_oApp.Form.Lbl_RecordingLength.Text = "00:00:03")
         m_oApp.Ui(Sub() m_oApp.Form.Cmd_StopRecording.PerformClick())
         Dim aFiles() As String = Outputs(sTemp)

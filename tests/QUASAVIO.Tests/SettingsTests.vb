@@ -2,14 +2,14 @@
 ' and what the main window takes from them.
 <Collection("Main window")>
 Public Class SettingsTests
+    Inherits MainWindowTestBase
     Implements IDisposable
 
-    Private ReadOnly m_oApp As MainWindowFixture
     Private ReadOnly m_oSaved As SavedSettings
     Private ReadOnly m_sConfig As String = MainWindowFixture.AppDir & "Settings/QUASAVIO.Objects.MySettings.SavedSettings.config"
 
     Public Sub New(oApp As MainWindowFixture)
-        m_oApp = oApp
+        MyBase.New(oApp)
         'The output types' default folder, which Save Changes needs to exist
         Directory.CreateDirectory(Environment.GetFolderPath(Environment.SpecialFolder.MyMusic))
         m_oSaved = m_oApp.Ui(Function() DirectCast(MySettings.Clone(), SavedSettings))
@@ -81,10 +81,10 @@ Public Class SettingsTests
                          oGrid.CurrentCell = GridCell(oGrid, 0, "Frequency")
                          oGrid.BeginEdit(False)
                          Dim oDropDown As ContextMenuStrip = DirectCast(GetType(Infragistics.Win.UltraWinGrid.UltraGrid).GetField("m_oDropDown", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).GetValue(oGrid), ContextMenuStrip)
-                         GetType(ToolStrip).GetMethod("OnItemClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oDropDown, {New ToolStripItemClickedEventArgs(oDropDown.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "22050"))})
+                         Raise(oDropDown, "OnItemClicked", New ToolStripItemClickedEventArgs(oDropDown.Items.Cast(Of ToolStripItem).First(Function(i) i.Text = "22050")))
                          oDropDown.Close()
                          oGrid.Rows(2).Cells("IsActive").Value = True
-                         f.BeginInvoke(Sub() ClickCellButton(oGrid, 2))
+                         f.BeginInvoke(Sub() Raise(oGrid, "OnCellContentClick", New DataGridViewCellEventArgs(oGrid.Columns("PATH").Index, 2)))
                      End Sub, False)
         ChooseFolder(sFolder)
         MainWindowFixture.AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f)
@@ -121,12 +121,7 @@ Public Class SettingsTests
                          f.Txt_Preset_Caption_1.Text = "Not saved"
                          f.BeginInvoke(Sub() f.Cmd_Close.PerformClick())
                      End Sub, False)
-        Dim sPrompt As String = Nothing
-        MainWindowFixture.AnswerDialog(Of QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm)(
-            Sub(m)
-                sPrompt = m.Controls("Lbl_Prompt").Text
-                m.AcceptButton.PerformClick()
-            End Sub)
+        Dim sPrompt As String = AnswerMessageBox()
         Assert.StartsWith("Warning: The folder path specified for output type 'Microsoft WAV' does not exist!", sPrompt)
         MainWindowFixture.AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f) f.Close())
         Assert.Equal(m_oSaved.PresetGain_Caption_1, m_oApp.Ui(Function() SharedElements.Objects.MySettings.PresetGain_Caption_1))
@@ -146,7 +141,7 @@ Public Class SettingsTests
                          Assert.Equal(2, CurveShown(f.Panel_FadeIn))
                          Assert.Equal(4, CurveShown(f.Panel_FadeOut))
                          AddHandler f.Chk_FadeOut_ContinueRec.BeforeTooltipIsShown, Sub(s As Object, ByRef sText As String) sTooltip = sText
-                         RaiseMouseEnter(f.Chk_FadeOut_ContinueRec)
+                         Raise(f.Chk_FadeOut_ContinueRec, "OnMouseEnter", EventArgs.Empty)
 
                          f.TabControl_Main.SelectedTab = f.Tab_MP3Encoding.Tab
                          f.Opt_MP3Encoding_VBR.Checked = True
@@ -187,8 +182,7 @@ Public Class SettingsTests
 
     <Fact>
     Public Sub AboutTabShowsTheLicenceRefusesASerialAndLogsALinkThatCannotBeOpened()
-        Dim sLog As String = Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "QUASAVIOLog.txt")
-        Dim iLogLength As Long = New FileInfo(sLog).Length
+        Dim iLogLength As Long = New FileInfo(LogPath).Length
         OpenSettings(Sub(f)
                          f.TabControl_Main.SelectedTab = f.Tab_AboutUs.Tab
                          Assert.Equal("1.0.0.0", f.Lbl_VersionInfo.Text)
@@ -198,36 +192,19 @@ Public Class SettingsTests
                          f.Txt_SerialNewSerial.Text = "ABCD-1234"
                          f.Cmd_SerialRegister.PerformClick()
                          Assert.Equal("The serial number was refused", f.Lbl_SerialStatus.Text)
-                         ClickLink(f.Link_OpenWeb)
-                         ClickLink(f.Link_PurchaseApp)
+                         Raise(f.Link_OpenWeb, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.Link_OpenWeb.Links(0)))
+                         Raise(f.Link_PurchaseApp, "OnLinkClicked", New LinkLabelLinkClickedEventArgs(f.Link_PurchaseApp.Links(0)))
                          f.Close()
                      End Sub)
         'No browser opens here: Mono's shell start fails, and each failure is logged
-        Dim sAdded As String
-        Using oStream As New FileStream(sLog, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            oStream.Seek(iLogLength, SeekOrigin.Begin)
-            sAdded = New StreamReader(oStream).ReadToEnd()
-        End Using
+        Dim sAdded As String = LogSince(iLogLength)
         Assert.Contains("Link_OpenWeb_LinkClicked", sAdded)
         Assert.Contains("Link_PurchaseApp_LinkClicked", sAdded)
-    End Sub
-
-    ' What the user does with the mouse, where the control offers no public way to do it.
-    Private Shared Sub ClickCellButton(oGrid As Infragistics.Win.UltraWinGrid.UltraGrid, iRow As Integer)
-        oGrid.GetType().GetMethod("OnCellContentClick", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oGrid, {New DataGridViewCellEventArgs(oGrid.Columns("PATH").Index, iRow)})
     End Sub
 
     Private Shared Function GridCell(oGrid As DataGridView, iRow As Integer, sColumn As String) As DataGridViewCell
         Return oGrid.Rows(iRow).Cells(oGrid.Columns(sColumn).Index)
     End Function
-
-    Private Shared Sub ClickLink(oLink As LinkLabel)
-        oLink.GetType().GetMethod("OnLinkClicked", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oLink, {New LinkLabelLinkClickedEventArgs(oLink.Links(0))})
-    End Sub
-
-    Private Shared Sub RaiseMouseEnter(oControl As Control)
-        GetType(Control).GetMethod("OnMouseEnter", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oControl, {EventArgs.Empty})
-    End Sub
 
     ''' <summary>The curve type the curve designer on the panel shows.</summary>
     Private Shared Function CurveShown(oPanel As Control) As Integer

@@ -2,13 +2,13 @@
 ' settings' UpdateAddress names (MainWindowFixture.UpdateFolder).
 <Collection("Main window")>
 Public Class UpdateTests
+    Inherits MainWindowTestBase
     Implements IDisposable
 
-    Private ReadOnly m_oApp As MainWindowFixture
     Private ReadOnly m_sPackage As String = MainWindowFixture.AppDir & "Settings/VersionInfo/1.2.0/"
 
     Public Sub New(oApp As MainWindowFixture)
-        m_oApp = oApp
+        MyBase.New(oApp)
     End Sub
 
     Public Sub Dispose() Implements IDisposable.Dispose
@@ -26,20 +26,6 @@ Public Class UpdateTests
         m_oApp.Ui(Sub() GetType(QUASAVIO.FrmMain).GetMethod("CheckForNewVersion", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(m_oApp.Form, Nothing))
     End Sub
 
-    Private ReadOnly Property LogPath As String
-        Get
-            Return Path.Combine(Environment.GetFolderPath(Environment.SpecialFolder.Personal), "QUASAVIOLog.txt")
-        End Get
-    End Property
-
-    ' What the program logged since the check started, read without blocking its writes.
-    Private Function LogSinceCheck() As String
-        Using oStream As New FileStream(LogPath, FileMode.Open, FileAccess.Read, FileShare.ReadWrite)
-            oStream.Seek(m_lLogStart, SeekOrigin.Begin)
-            Return New StreamReader(oStream).ReadToEnd()
-        End Using
-    End Function
-
     Private Sub Publish(sVersion As String)
         Dim sPackage As String = Path.Combine(MainWindowFixture.UpdateFolder, "package")
         Directory.CreateDirectory(sPackage)
@@ -56,12 +42,7 @@ Public Class UpdateTests
         Publish("1.2.0")
         CheckForNewVersion()
 
-        Dim sPrompt As String = Nothing
-        MainWindowFixture.AnswerDialog(Of QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm)(
-            Sub(f)
-                sPrompt = f.Controls("Lbl_Prompt").Text
-                f.AcceptButton.PerformClick()
-            End Sub)
+        Dim sPrompt As String = AnswerMessageBox()
         Assert.StartsWith("Version 1.2.0 has been downloaded", sPrompt)
         ' Unpacked where the launcher installs from at the next start; only the launcher is replaced now.
         Assert.Equal("1.2.0", File.ReadAllText(m_sPackage & "new.txt"))
@@ -74,9 +55,9 @@ Public Class UpdateTests
         For Each sVersion As String In New String() {"1.0", "0.9.9.9.9"}
             Publish(sVersion)
             CheckForNewVersion()
-            m_oApp.WaitFor(Function() LogSinceCheck().Contains("Current Version: " & sVersion))
+            m_oApp.WaitFor(Function() LogSince(m_lLogStart).Contains("Current Version: " & sVersion))
             Threading.Thread.Sleep(500)
-            Assert.DoesNotContain("Upgrading", LogSinceCheck())
+            Assert.DoesNotContain("Upgrading", LogSince(m_lLogStart))
             Assert.False(Directory.Exists(MainWindowFixture.AppDir & "Settings/VersionInfo/" & sVersion))
         Next
     End Sub

@@ -3,19 +3,10 @@
 ' Delete Selection, Normalize and Save run by their buttons.
 <Collection("Main window")>
 Public Class WaveformTests
-    Implements IDisposable
-
-    Private ReadOnly m_oApp As MainWindowFixture
-    Private ReadOnly m_sDir As String = Path.Combine(Path.GetTempPath(), "QUASAVIOWaveform" & Guid.NewGuid().ToString("N"))
+    Inherits HistoryTestBase
 
     Public Sub New(oApp As MainWindowFixture)
-        m_oApp = oApp
-        Directory.CreateDirectory(m_sDir)
-    End Sub
-
-    Public Sub Dispose() Implements IDisposable.Dispose
-        m_oApp.Ui(Sub() m_oApp.Form.Cmd_ClearRecentlyRecorded.PerformClick())
-        Directory.Delete(m_sDir, True)
+        MyBase.New(oApp)
     End Sub
 
     <Fact>
@@ -70,11 +61,7 @@ Public Class WaveformTests
         MP3StudioV3.HSCommon.Manager.IsValidForTests = False
         Try
             m_oApp.Ui(Sub() m_oApp.Form.BeginInvoke(Sub() m_oApp.Form.Cmd_Editing_StartStop.PerformClick()))
-            MainWindowFixture.AnswerDialog(Of QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm)(
-                Sub(m)
-                    sPrompt = m.Controls("Lbl_Prompt").Text
-                    m.AcceptButton.PerformClick()
-                End Sub)
+            sPrompt = AnswerMessageBox()
         Finally
             MP3StudioV3.HSCommon.Manager.IsValidForTests = True
         End Try
@@ -106,19 +93,10 @@ Public Class WaveformTests
 
     ''' <summary>Makes a stereo WAV from an ffmpeg source, drops it on the history, selects its row and shows File Details.</summary>
     Private Function LoadRecording(sSource As String) As RecordedItem
-        Dim sPath As String = Path.Combine(m_sDir, Guid.NewGuid().ToString("N") & ".wav")
-        Using oFfmpeg As Process = Process.Start(New ProcessStartInfo("ffmpeg", "-v error -f lavfi -i " & sSource & " -ac 2 " & sPath) With {.UseShellExecute = False})
-            oFfmpeg.WaitForExit()
-        End Using
+        Dim sPath As String = MakeSound(Guid.NewGuid().ToString("N") & ".wav", sSource)
+        DropFiles({sPath}, sPath)
+        Dim oRow As Infragistics.Win.UltraWinGrid.UltraGridRow = SelectRow(sPath)
         With m_oApp.Form
-            m_oApp.Ui(Sub() GetType(Control).GetMethod("OnDragDrop", Reflection.BindingFlags.Instance Or Reflection.BindingFlags.NonPublic).Invoke(.Grid_RecentlyRecorded,
-                          {New DragEventArgs(New DataObject(DataFormats.FileDrop, {sPath}), 0, 0, 0, DragDropEffects.Copy, DragDropEffects.Copy)}))
-            Dim oRow As Infragistics.Win.UltraWinGrid.UltraGridRow = Nothing
-            m_oApp.WaitFor(Function()
-                               oRow = .Grid_RecentlyRecorded.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).FirstOrDefault(Function(r) CType(r.ListObject, RecordedItem).Path = sPath)
-                               Return oRow IsNot Nothing
-                           End Function)
-            m_oApp.Ui(Sub() .Grid_RecentlyRecorded.ActiveRow = oRow)
             m_oApp.WaitFor(Function() .Tab_FileDetails.Tab.Text.StartsWith(Path.GetFileNameWithoutExtension(sPath)) AndAlso Not .Panel_IsLoading.Visible)
             m_oApp.Ui(Sub() .TabControl_Main.SelectedTab = .Tab_FileDetails.Tab)
             Return CType(oRow.ListObject, RecordedItem)
