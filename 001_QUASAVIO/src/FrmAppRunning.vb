@@ -22,11 +22,11 @@ Public Class FrmAppRunning
         Dim success As Boolean = False
         Try
             Dim aProcessList() As System.Diagnostics.Process
-            aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+            aProcessList = GetMainAppProcesses()
             ' Stops early if the form is disposed, leaving success False.
             Do While aProcessList.Length <> 0 AndAlso Me.IsDisposed = False
                 Threading.Thread.Sleep(1000)
-                aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+                aProcessList = GetMainAppProcesses()
             Loop
             success = aProcessList.Length = 0
         Catch ex As Exception
@@ -48,8 +48,31 @@ Public Class FrmAppRunning
 
     Friend Shared Function IsProcessRunning() As Boolean
         Dim aProcessList() As System.Diagnostics.Process
-        aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+        aProcessList = GetMainAppProcesses()
         Return (aProcessList.Length > 0)
+    End Function
+
+    ' The main program's processes by name, as Windows lists them; under Mono the process is
+    ' mono's, and its command line names the main program's exe.
+    Private Shared Function GetMainAppProcesses() As System.Diagnostics.Process()
+        Dim aProcessList() As System.Diagnostics.Process
+        aProcessList = System.Diagnostics.Process.GetProcessesByName("MP3StudioV3")
+        If aProcessList.Length <> 0 Then Return aProcessList
+        Dim oMonoList As New List(Of System.Diagnostics.Process)
+        For Each oProcess As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses()
+            Dim sCommandLine As String = "/proc/" & oProcess.Id & "/cmdline"
+            Try
+                If System.IO.File.Exists(sCommandLine) AndAlso Array.Exists(System.IO.File.ReadAllText(sCommandLine).Split(ChrW(0)), AddressOf IsMainAppPath) Then
+                    oMonoList.Add(oProcess)
+                End If
+            Catch ex As System.IO.IOException
+                ' The process has ended meanwhile.
+            End Try
+        Next
+        Return oMonoList.ToArray
+    End Function
+    Private Shared Function IsMainAppPath(ByVal sArgument As String) As Boolean
+        Return String.Compare(System.IO.Path.GetFileName(sArgument), "MP3StudioV3.exe", True) = 0
     End Function
 
 End Class

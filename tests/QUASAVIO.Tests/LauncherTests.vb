@@ -101,10 +101,11 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub WaitsWhileTheMainProgramStillRuns()
-        ' A native process named like the main program, running for 3 seconds.
-        Dim sRunning As String = Path.Combine(m_sApp, "MP3StudioV3")
-        File.Copy("/bin/sleep", sRunning)
-        Dim oRunning As Process = Process.Start(sRunning, "3")
+        ' An exe named like the main program, run by mono as the launcher runs it, for 3 seconds.
+        Dim sRunning As String = Path.Combine(m_sApp, "Running", "MP3StudioV3.exe")
+        Directory.CreateDirectory(Path.GetDirectoryName(sRunning))
+        File.Copy("/usr/lib/mono/4.5/csharp.exe", sRunning)
+        Dim oRunning As Process = Process.Start("mono", """" & sRunning & """ -e ""System.Threading.Thread.Sleep(3000);""")
         Dim dStart As Date = Now
         Assert.Equal("", RunLauncher(""))
         Assert.True(oRunning.HasExited)
