@@ -249,10 +249,31 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub MessagesShowWithTheirIconsOpenTheSettingsOnDoubleClickAndClear()
-        m_oApp.Ui(Sub() Methods.PublicUpdMessage("Settings wanted", Updates.UpdateUserItem.eUpdateUserType.Warning, Updates.UpdateUserItem.eAction.OpenSettingsTray))
+        'Posted from a worker thread, as the program's threads post, after the list was scrolled down
+        Dim oPost As Action(Of String) = Sub(sBody)
+                                             Dim oPoster As New Threading.Thread(Sub() Methods.PublicUpdMessage(sBody, Updates.UpdateUserItem.eUpdateUserType.Warning, Updates.UpdateUserItem.eAction.OpenSettingsTray))
+                                             oPoster.Start()
+                                             oPoster.Join()
+                                         End Sub
+        For i As Integer = 1 To 3
+            oPost("Older message")
+        Next
+        m_oApp.Ui(Sub() Raise(m_oApp.Form.Grid_Updates, "OnMouseWheel", New MouseEventArgs(MouseButtons.None, 0, 10, 10, -120)))
+        Assert.True(m_oApp.Ui(Function() m_oApp.Form.Grid_Updates.VerticalScrollingOffset > 0))
+        oPost("Settings wanted")
         m_oApp.Ui(Sub()
                       With m_oApp.Form
+                          'The newest message is the first row in view, its icon first, then its whole text
+                          Dim oGrid As DataGridView = .Grid_Updates
+                          Assert.Equal(0, oGrid.FirstDisplayedScrollingRowIndex)
+                          Assert.Equal(0, oGrid.VerticalScrollingOffset)
+                          Dim oIcon As DataGridViewColumn = oGrid.Columns("ICON"), oBody As DataGridViewColumn = oGrid.Columns("Body")
+                          Assert.Equal({oIcon, oBody}, oGrid.Columns.Cast(Of DataGridViewColumn).Where(Function(c) c.Visible).OrderBy(Function(c) c.DisplayIndex))
+                          Dim sShown As String = CStr(oGrid.Rows(0).Cells(oBody.Index).FormattedValue)
+                          Assert.EndsWith("Settings wanted", sShown)
+                          Assert.True(oBody.Width >= TextRenderer.MeasureText(sShown, oGrid.Font).Width, oBody.Width & " < text of " & sShown)
                           Dim iRow As Integer = .Grid_Updates.Rows.Cast(Of Infragistics.Win.UltraWinGrid.UltraGridRow).First(Function(r) DirectCast(r.ListObject, Updates.UpdateUserItem).Body.EndsWith("Settings wanted")).Index
+                          Assert.Equal(0, iRow)
                           Assert.Same(.Pic_Updates_Warning.Image, .Grid_Updates.Rows(iRow).Cells("ICON").Appearance.Image)
                           .BeginInvoke(Sub() Raise(.Grid_Updates, "OnCellDoubleClick", New DataGridViewCellEventArgs(0, iRow)))
                       End With

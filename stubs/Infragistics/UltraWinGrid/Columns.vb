@@ -29,7 +29,18 @@ Namespace Infragistics.Win.UltraWinGrid
             Set(ByVal value As Integer)
                 Dim oGridColumn As DataGridViewColumn = m_oColumn.GridColumn
                 If oGridColumn.DataGridView Is Nothing Then Return
-                oGridColumn.DisplayIndex = Math.Max(0, Math.Min(value, oGridColumn.DataGridView.Columns.Count - 1))
+                Dim oColumns As DataGridViewColumnCollection = oGridColumn.DataGridView.Columns
+                Dim iPosition As Integer = Math.Max(0, Math.Min(value, oColumns.Count - 1))
+                oGridColumn.DisplayIndex = iPosition
+                ' Mono's grid puts the column it lists first in front on an equal display index, so
+                ' there the columns from this position on are moved to the end, in their new order.
+                If oGridColumn.DisplayIndex <> iPosition Then
+                    Dim oOrder As New List(Of DataGridViewColumn)(oColumns.Cast(Of DataGridViewColumn)().Where(Function(c) c IsNot oGridColumn).OrderBy(Function(c) c.DisplayIndex))
+                    oOrder.Insert(iPosition, oGridColumn)
+                    For i As Integer = iPosition To oOrder.Count - 1
+                        oOrder(i).DisplayIndex = oColumns.Count
+                    Next
+                End If
             End Set
         End Property
 

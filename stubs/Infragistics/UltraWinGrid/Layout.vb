@@ -217,7 +217,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Return If(iIndex < 0, Nothing, m_oGrid.Rows(iIndex))
             End Get
             Set(ByVal value As UltraGridRow)
-                If value IsNot Nothing AndAlso value.Index >= 0 Then m_oGrid.FirstDisplayedScrollingRowIndex = value.Index
+                If value IsNot Nothing AndAlso value.Index >= 0 Then m_oGrid.ScrollToRow(value.Index)
             End Set
         End Property
 

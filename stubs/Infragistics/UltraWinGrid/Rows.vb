@@ -112,7 +112,7 @@ Namespace Infragistics.Win.UltraWinGrid
     Public Class UltraGridRow
 
         Friend ReadOnly Grid As UltraGrid
-        Friend ReadOnly GridRow As DataGridViewRow
+        Friend GridRow As DataGridViewRow
 
         Friend Sub New(ByVal grid As UltraGrid, ByVal gridRow As DataGridViewRow)
             Me.Grid = grid

@@ -188,7 +188,21 @@ Namespace Infragistics.Win.UltraWinGrid
                 Invoke(New ListChangedEventHandler(AddressOf List_ListChanged), sender, e)
                 Return
             End If
+            If e.ListChangedType = ListChangedType.ItemAdded Then MoveRowsDown(e.NewIndex)
             InitializeNewRows()
+        End Sub
+
+        ' Mono's grid adds the row of an inserted item at the end and shows each row the item at its
+        ' index: the wrappers from the insert on move down a row with their items, as rows do on Windows.
+        Private Sub MoveRowsDown(ByVal iIndex As Integer)
+            If iIndex < 0 OrElse iIndex >= GridRows.Count OrElse GridRows(iIndex).Tag Is Nothing Then Return
+            For i As Integer = GridRows.Count - 1 To iIndex + 1 Step -1
+                Dim oRow As UltraGridRow = TryCast(GridRows(i - 1).Tag, UltraGridRow)
+                GridRows(i).Tag = oRow
+                If oRow IsNot Nothing Then oRow.GridRow = GridRows(i)
+            Next
+            GridRows(iIndex).Tag = Nothing
+            Invalidate()
         End Sub
 
         ' Rows without a wrapper are new: InitializeRow for each. Columns without one mean the
@@ -205,6 +219,18 @@ Namespace Infragistics.Win.UltraWinGrid
             For i As Integer = 0 To GridRows.Count - 1
                 If GridRows(i).Tag Is Nothing Then FireInitializeRow(Rows(i), False)
             Next
+        End Sub
+
+        ' Mono's grid only stores FirstDisplayedScrollingRowIndex and shows the rows from where its
+        ' scroll bar stands, which it reads again on a resize.
+        Friend Sub ScrollToRow(ByVal iIndex As Integer)
+            FirstDisplayedScrollingRowIndex = iIndex
+            Dim iOffset As Integer = 0
+            For i As Integer = 0 To iIndex - 1
+                If GridRows(i).Visible Then iOffset += GridRows(i).Height
+            Next
+            VerticalScrollBar.Value = Math.Max(VerticalScrollBar.Minimum, Math.Min(iOffset, VerticalScrollBar.Maximum))
+            OnResize(EventArgs.Empty)
         End Sub
 
         Friend Sub FireInitializeRow(ByVal oRow As UltraGridRow, ByVal bReInitialize As Boolean)
@@ -240,9 +266,13 @@ Namespace Infragistics.Win.UltraWinGrid
         ' ExtendLastColumn: the last column shown takes the room left.
         Private Sub ApplyAutoFit()
             If DisplayLayout.AutoFitStyle <> AutoFitStyle.ExtendLastColumn Then Return
-            Dim oLast As DataGridViewColumn = Columns.GetLastColumn(DataGridViewElementStates.Visible, DataGridViewElementStates.None)
+            ' (Mono's grid answers GetLastColumn with Nothing.)
+            Dim oLast As DataGridViewColumn = Nothing
+            For Each oColumn As DataGridViewColumn In Columns
+                If oColumn.Visible AndAlso (oLast Is Nothing OrElse oColumn.DisplayIndex > oLast.DisplayIndex) Then oLast = oColumn
+            Next
             If oLast Is Nothing Then Return
-            Dim iRoom As Integer = ClientSize.Width - 2 - If(RowHeadersVisible, RowHeadersWidth, 0)
+            Dim iRoom As Integer = ClientSize.Width - 2 - If(RowHeadersVisible, RowHeadersWidth, 0) - SystemInformation.VerticalScrollBarWidth
             For Each oColumn As DataGridViewColumn In Columns
                 If oColumn.Visible AndAlso oColumn IsNot oLast Then iRoom -= oColumn.Width
             Next
