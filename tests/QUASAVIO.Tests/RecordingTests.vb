@@ -248,17 +248,25 @@ Public Class RecordingTests
     End Sub
 
     <Fact>
-    Public Sub SilenceDetectionKeepsTheSoundAndStopsOnTheSilenceAfterIt()
+    Public Sub SilenceDetectionKeepsTheSoundAndStopsAtOnceUnfadedOnTheSilenceAfterItWithoutItsFadeOutSetting()
         SetInput(1.5, 2, 6, 0.5)
         MySettings.SilenceDetectionActive_Starting = True
         MySettings.SilenceDetectionActive_Ending = True
+        'Fade Out on, with its 2 s recorded on Stop, but not for a silence stop
+        MySettings.FadeOut_RecordForFadeOutLengthOnStop = True
+        MySettings.FadeOutSeconds = 2
+        MySettings.SilenceDetectionUseFadeOut = False
+        SetFades(False, True)
         Dim sTemp As String = StartTake()
+        m_oApp.WaitFor(Function() Messages().Any(Function(s) s.Contains("Silence detection stopped the recording")))
+        Assert.Equal("Start Recording", m_oApp.Ui(Function() m_oApp.Form.Cmd_StartRecording.Text))
 
         Dim aPeaks() As Double = Peaks(Outputs(sTemp).Single())
-        'The tone with about 300 ms kept before and after it
+        'The tone, unfaded, with about 300 ms kept before and after it
         Assert.InRange(aPeaks.Length, 24, 30)
         Assert.InRange(aPeaks(0), 0, 0.01)
         Assert.InRange(aPeaks(4), 0.45, 0.51)
+        Assert.InRange(aPeaks(20), 0.45, 0.51)
         Assert.InRange(aPeaks(aPeaks.Length - 1), 0, 0.01)
     End Sub
 
