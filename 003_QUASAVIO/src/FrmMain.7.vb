@@ -222,7 +222,12 @@ Partial Public Class FrmMain
       End Try
    End Sub
    Private Sub Track_AutoGainDB_ValueObjectChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Track_SoftwareGain.ValueObjectChanged
-
+      Try
+         ' The trackbar holds tenths of a dB: 81 shows "+8.1 DB".
+         Lbl_AutoGain_Value.Text = Format(Track_SoftwareGain.Value / 10, "+0.0;-0.0") & " DB"
+      Catch ex As Exception
+         RaiseQuickError(ex)
+      End Try
    End Sub
 
    ''' <summary>

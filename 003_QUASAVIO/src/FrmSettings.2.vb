@@ -80,10 +80,12 @@ Partial Public Class FrmSettings
                 m_oCurrentSettings.FadeOutPerc = 100 - (m_oCurrentSettings.FadeInPerc + 1)
             End If
 
-            'Keep the recording device, channel and format the main window switched to meanwhile
+            'Keep the recording device, channel and format, and the Custom and last gain, the main window set meanwhile
             m_oCurrentSettings.SelectedSoundCardDeviceID = SharedElements.Objects.MySettings.SelectedSoundCardDeviceID
             m_oCurrentSettings.SelectedSoundCardChannelID = SharedElements.Objects.MySettings.SelectedSoundCardChannelID
             m_oCurrentSettings.SelectedSoundCardFormatID = SharedElements.Objects.MySettings.SelectedSoundCardFormatID
+            m_oCurrentSettings.PresetGain_Volume_6 = SharedElements.Objects.MySettings.PresetGain_Volume_6
+            m_oCurrentSettings.LastGainPerc_Linear = SharedElements.Objects.MySettings.LastGainPerc_Linear
 
             'Save settings
             SharedElements.Objects.MySettings = m_oCurrentSettings

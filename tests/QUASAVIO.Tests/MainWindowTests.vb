@@ -50,7 +50,7 @@ Public Class MainWindowTests
     End Sub
 
     <Fact>
-    Public Sub GainSlidersArrowsAndPresetsSetTheRecorderAndHighlightTheMatchingPreset()
+    Public Sub GainSlidersArrowsAndPresetsSetTheRecorderShowTheSoftwareGainAndHighlightTheMatchingPreset()
         m_oApp.Ui(Sub()
                       With m_oApp.Form
                           Dim iSoftware As Integer = .Track_SoftwareGain.Value, iHardware As Integer = .Track_HardwareGain.Value, iTarget As Integer = MySettings.GainAdjustmentTarget
@@ -60,10 +60,12 @@ Public Class MainWindowTests
                           Assert.Equal(80, .Track_SoftwareGain.Value)
                           Assert.Equal(80, MySettings.LastGainPerc_Linear)
                           Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
+                          Assert.Equal("+8.0 DB", .Lbl_AutoGain_Value.Text)
                           Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
                           Raise(.Pic_Track_AutoGainDB_Up, "OnClick", EventArgs.Empty)
                           Raise(.Pic_Track_AutoGainDB_Down, "OnClick", EventArgs.Empty)
                           Assert.Equal(81, .Track_SoftwareGain.Value)
+                          Assert.Equal("+8.1 DB", .Lbl_AutoGain_Value.Text)
                           Assert.Equal("Orange", .Cmd_PresetGain_3.StyleSetName)
 
                           MySettings.GainAdjustmentTarget = SavedSettings.eGainAdjustmentTarget.HardwareFirst

@@ -43,8 +43,9 @@ Public Class SettingsTests
     End Sub
 
     <Fact>
-    Public Sub DevicesChosenInTheDialogAreWhatTheMainWindowRecordsFromAndPlaysToAndAreSaved()
+    Public Sub DevicesChosenInTheDialogAreWhatTheMainWindowRecordsFromAndPlaysToAndAreSavedWithTheCustomGainItsVolumeTestSet()
         Dim aOld() As Integer = m_oApp.Ui(Function() New Integer() {m_oApp.Form.SelectedChannelID, m_oApp.Form.SelectedFormatID})
+        m_oApp.Ui(Sub() m_oApp.Form.AURecorder.SetInputDeviceChannelVolume(m_oApp.Form.SelectedDeviceID, 1, 73))
         OpenSettings(Sub(f)
                          f.TabControl_Main.SelectedTab = f.Tab_Devices.Tab
                          Assert.Equal("Stand-in input device", f.Cbo_Devices.Text)
@@ -53,11 +54,16 @@ Public Class SettingsTests
                          f.Cbo_DeviceFormats.SelectedIndex = 3
                          Assert.Equal(1, m_oApp.Form.SelectedChannelID)
                          Assert.Equal(3, m_oApp.Form.SelectedFormatID)
-                         f.Cmd_Close.PerformClick()
-                     End Sub)
+                     End Sub, False)
+        'The main window's volume test of the new channel makes its volume the Custom gain before Save
+        m_oApp.WaitFor(Function() SharedElements.Objects.MySettings.PresetGain_Volume_6 = 73)
+        MainWindowFixture.AnswerDialog(Of QUASAVIO.FrmSettings)(Sub(f) f.Cmd_Close.PerformClick())
+        m_oApp.WaitFor(Function() Not Application.OpenForms.OfType(Of QUASAVIO.FrmSettings)().Any())
+        Assert.Equal("Custom (73)", m_oApp.Ui(Function() m_oApp.Form.Cmd_PresetGain_Custom.Text))
         Dim sConfig As String = File.ReadAllText(m_sConfig)
         Assert.Contains("<SelectedSoundCardChannelID>1<", sConfig)
         Assert.Contains("<SelectedSoundCardFormatID>3<", sConfig)
+        Assert.Contains("<PresetGain_Volume_6>73<", sConfig)
         m_oApp.Ui(Sub()
                       m_oApp.Form.SelectedChannelID = aOld(0)
                       m_oApp.Form.SelectedFormatID = aOld(1)

@@ -141,8 +141,8 @@ Namespace Infragistics.Win.UltraWinEditors
             End If
         End Sub
 
-        Protected Overrides Sub OnValueChanged(ByVal e As EventArgs)
-            MyBase.OnValueChanged(e)
+        ' Taken from the event: Mono's TrackBar raises ValueChanged without calling OnValueChanged.
+        Private Sub UltraTrackBar_ValueChanged(ByVal sender As Object, ByVal e As EventArgs) Handles Me.ValueChanged
             RaiseEvent ValueObjectChanged(Me, EventArgs.Empty)
         End Sub
 
