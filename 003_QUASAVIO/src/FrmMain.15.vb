@@ -407,7 +407,7 @@ Partial Public Class FrmMain
         End Try
     End Sub
     Public Sub RefreshBanners()
-        Dim cPath As String = ApplicationDirectory(eAppPathType.Resources)
+        Dim cPath As String = ApplicationDirectory(eAppPathType.Banners)
         cPath &= IIf(Strings.Right(cPath, 1) = "\", "", "\")
         cPath &= "QUASAVIO.jpg"
 

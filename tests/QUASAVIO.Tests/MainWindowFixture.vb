@@ -19,6 +19,8 @@ Public Class MainWindowFixture
     Public Shared ReadOnly AppDir As String = Application.StartupPath & Path.DirectorySeparatorChar
     Public Shared ReadOnly UpdateFolder As String = Path.Combine(Path.GetTempPath(), "quasavio_updates") & Path.DirectorySeparatorChar
     Private Shared ReadOnly m_aAppFolders() As String = {"Settings", "Skins", "Temporary", "VersionInfo"}
+    'The app folders that were not there before, which Dispose deletes
+    Private ReadOnly m_oNewFolders As New List(Of String)
     Private m_oUiThread As Threading.Thread
 
     'What the start showed, for StartTests
@@ -28,7 +30,7 @@ Public Class MainWindowFixture
 
     Public Sub New()
         For Each sFolder As String In m_aAppFolders
-            If Directory.Exists(AppDir & sFolder) Then Directory.Delete(AppDir & sFolder, True)
+            If Not Directory.Exists(AppDir & sFolder) Then m_oNewFolders.Add(sFolder)
         Next
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Settings"), AppDir & "Settings")
         CopyFolder(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "Skins"), AppDir & "Skins")
@@ -76,7 +78,7 @@ Public Class MainWindowFixture
         m_oUiThread.Join(30000)
         MDIForm = Nothing
         Directory.Delete(UpdateFolder, True)
-        For Each sFolder As String In m_aAppFolders
+        For Each sFolder As String In m_oNewFolders
             If Directory.Exists(AppDir & sFolder) Then Directory.Delete(AppDir & sFolder, True)
         Next
     End Sub

@@ -293,7 +293,8 @@ Public Class MainWindowTests
 
     <Fact>
     Public Sub TheAdvertShowsItsImageAndAFailedClickIsLogged()
-        Dim sImage As String = MainWindowFixture.AppDir & "Resources" & Path.DirectorySeparatorChar & "QUASAVIO.jpg"
+        Dim sImage As String = MainWindowFixture.AppDir & "Banners" & Path.DirectorySeparatorChar & "QUASAVIO.jpg"
+        Dim bNewFolder As Boolean = Not Directory.Exists(Path.GetDirectoryName(sImage))
         Directory.CreateDirectory(Path.GetDirectoryName(sImage))
         Using oBitmap As New Bitmap(4, 4)
             oBitmap.Save(sImage, Imaging.ImageFormat.Png)
@@ -308,7 +309,8 @@ Public Class MainWindowTests
             Dim sAfter As String = m_oApp.Ui(Function() File.ReadAllText(LogPath))
             Assert.Contains("Pic_Advert_Click", sAfter.Substring(sAfter.LastIndexOf("Advert test")))
         Finally
-            Directory.Delete(Path.GetDirectoryName(sImage), True)
+            File.Delete(sImage)
+            If bNewFolder Then Directory.Delete(Path.GetDirectoryName(sImage))
         End Try
     End Sub
 End Class

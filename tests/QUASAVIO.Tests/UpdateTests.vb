@@ -6,6 +6,9 @@ Public Class UpdateTests
     Implements IDisposable
 
     Private ReadOnly m_sPackage As String = MainWindowFixture.AppDir & "Settings/VersionInfo/1.2.0/"
+    'What the check puts in the app folder, when it was not there before
+    Private ReadOnly m_bNewVersionInfo As Boolean = Not Directory.Exists(MainWindowFixture.AppDir & "Settings/VersionInfo")
+    Private ReadOnly m_bNewLauncher As Boolean = Not File.Exists(MainWindowFixture.AppDir & "MP3PreApp.exe")
 
     Public Sub New(oApp As MainWindowFixture)
         MyBase.New(oApp)
@@ -14,8 +17,8 @@ Public Class UpdateTests
     Public Sub Dispose() Implements IDisposable.Dispose
         File.WriteAllText(MainWindowFixture.UpdateFolder & "VersionInfo/versioninfo.txt", "1.0.0.0")
         MySettings.UpdateAddress = New Uri(MainWindowFixture.UpdateFolder).AbsoluteUri
-        If Directory.Exists(MainWindowFixture.AppDir & "Settings/VersionInfo") Then Directory.Delete(MainWindowFixture.AppDir & "Settings/VersionInfo", True)
-        File.Delete(MainWindowFixture.AppDir & "MP3PreApp.exe")
+        If m_bNewVersionInfo AndAlso Directory.Exists(MainWindowFixture.AppDir & "Settings/VersionInfo") Then Directory.Delete(MainWindowFixture.AppDir & "Settings/VersionInfo", True)
+        If m_bNewLauncher Then File.Delete(MainWindowFixture.AppDir & "MP3PreApp.exe")
     End Sub
 
     Private m_lLogStart As Long

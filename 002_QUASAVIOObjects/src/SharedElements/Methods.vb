@@ -172,7 +172,6 @@ Public Class Methods
         SettingsFolder
         SkinFolder
         Banners
-        Resources
         None
     End Enum
 
@@ -190,7 +189,6 @@ Public Class Methods
             Case eAppPathType.TemporaryFolder : sRet = sRet & "Temporary"
             Case eAppPathType.SkinFolder : sRet = sRet & "Skins"
             Case eAppPathType.Banners : sRet = sRet & "Banners"
-            Case eAppPathType.Resources : sRet = sRet & "Resources"
         End Select
         If Right(sRet, 1) <> "\" Then sRet = sRet & "\"
         Return sRet
