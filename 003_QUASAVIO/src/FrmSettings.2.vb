@@ -543,9 +543,9 @@ Partial Public Class FrmSettings
 
             'Select the encoding mode
             Select Case m_oCurrentSettings.MP3Encoding_Mode
-                Case 1 : Opt_MP3Encoding_CBR.Checked = True
-                Case 2 : Opt_MP3Encoding_VBR.Checked = True
-                Case 3 : Opt_MP3Encoding_ABR.Checked = True
+                Case MySettings.SavedSettings.eMP3EncodingMode.CBR : Opt_MP3Encoding_CBR.Checked = True
+                Case MySettings.SavedSettings.eMP3EncodingMode.VBR : Opt_MP3Encoding_VBR.Checked = True
+                Case MySettings.SavedSettings.eMP3EncodingMode.ABR : Opt_MP3Encoding_ABR.Checked = True
             End Select
         Catch ex As System.Exception
             RaiseQuickError(ex)
@@ -555,9 +555,9 @@ Partial Public Class FrmSettings
     Private Sub RefreshGainAdjustment()
         Try
             Select Case m_oCurrentSettings.GainAdjustmentTarget
-                Case 1 : Opt_Gain_HardwareFirst.Checked = True
-                Case 2 : Opt_Gain_HardwareOnly.Checked = True
-                Case 3 : Opt_Gain_SoftwareOnly.Checked = True
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareFirst : Opt_Gain_HardwareFirst.Checked = True
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.HardwareOnly : Opt_Gain_HardwareOnly.Checked = True
+                Case MySettings.SavedSettings.eGainAdjustmentTarget.SoftwareOnly : Opt_Gain_SoftwareOnly.Checked = True
             End Select
         Catch ex As System.Exception
             RaiseQuickError(ex)
@@ -613,8 +613,20 @@ Partial Public Class FrmSettings
         Try
             If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
             ' The curve types are stored as 1 to 5 in the order of the options, as RefreshFadingTab reads them.
-            Dim iFadeIn As Integer = Array.IndexOf(New Object() {Opt_FadeIn_Linear, Opt_FadeIn_Exponential, Opt_FadeIn_Cosine, Opt_FadeIn_Smooth, Opt_FadeIn_Custom}, sender) + 1
-            Dim iFadeOut As Integer = Array.IndexOf(New Object() {Opt_FadeOut_Linear, Opt_FadeOut_Exponential, Opt_FadeOut_Cosine, Opt_FadeOut_Smooth, Opt_FadeOut_Custom}, sender) + 1
+            Dim iFadeIn As Integer = 0
+            Dim iFadeOut As Integer = 0
+            Select Case CType(sender, Control).Name
+                Case Opt_FadeIn_Linear.Name : iFadeIn = 1
+                Case Opt_FadeIn_Exponential.Name : iFadeIn = 2
+                Case Opt_FadeIn_Cosine.Name : iFadeIn = 3
+                Case Opt_FadeIn_Smooth.Name : iFadeIn = 4
+                Case Opt_FadeIn_Custom.Name : iFadeIn = 5
+                Case Opt_FadeOut_Linear.Name : iFadeOut = 1
+                Case Opt_FadeOut_Exponential.Name : iFadeOut = 2
+                Case Opt_FadeOut_Cosine.Name : iFadeOut = 3
+                Case Opt_FadeOut_Smooth.Name : iFadeOut = 4
+                Case Opt_FadeOut_Custom.Name : iFadeOut = 5
+            End Select
             If iFadeIn > 0 Then
                 m_oCurrentSettings.FadeInCurveType = iFadeIn
                 If m_iSettingsCurveDesigner_FadeIn_Id <> 0 Then AuSoundEditor.Effects.CurveDesigner.DisplayCurveType(m_iSettingsCurveDesigner_FadeIn_Id, iFadeIn)
@@ -630,7 +642,11 @@ Partial Public Class FrmSettings
     Private Sub Opt_Gain_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt_Gain_HardwareFirst.CheckedChanged, Opt_Gain_HardwareOnly.CheckedChanged, Opt_Gain_SoftwareOnly.CheckedChanged
         Try
             If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
-            m_oCurrentSettings.GainAdjustmentTarget = Array.IndexOf(New Object() {Opt_Gain_HardwareFirst, Opt_Gain_HardwareOnly, Opt_Gain_SoftwareOnly}, sender) + 1
+            Select Case CType(sender, Control).Name
+                Case Opt_Gain_HardwareFirst.Name : m_oCurrentSettings.GainAdjustmentTarget = MySettings.SavedSettings.eGainAdjustmentTarget.HardwareFirst
+                Case Opt_Gain_HardwareOnly.Name : m_oCurrentSettings.GainAdjustmentTarget = MySettings.SavedSettings.eGainAdjustmentTarget.HardwareOnly
+                Case Opt_Gain_SoftwareOnly.Name : m_oCurrentSettings.GainAdjustmentTarget = MySettings.SavedSettings.eGainAdjustmentTarget.SoftwareOnly
+            End Select
         Catch ex As System.Exception
             RaiseQuickError(ex)
         End Try
@@ -639,7 +655,11 @@ Partial Public Class FrmSettings
     Private Sub Opt_MP3Encoding_CheckedChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Opt_MP3Encoding_CBR.CheckedChanged, Opt_MP3Encoding_VBR.CheckedChanged, Opt_MP3Encoding_ABR.CheckedChanged
         Try
             If Not DirectCast(sender, QUASAVIOOptionBox).Checked Then Exit Sub
-            m_oCurrentSettings.MP3Encoding_Mode = Array.IndexOf(New Object() {Opt_MP3Encoding_CBR, Opt_MP3Encoding_VBR, Opt_MP3Encoding_ABR}, sender) + 1
+            Select Case CType(sender, Control).Name
+                Case Opt_MP3Encoding_CBR.Name : m_oCurrentSettings.MP3Encoding_Mode = MySettings.SavedSettings.eMP3EncodingMode.CBR
+                Case Opt_MP3Encoding_VBR.Name : m_oCurrentSettings.MP3Encoding_Mode = MySettings.SavedSettings.eMP3EncodingMode.VBR
+                Case Opt_MP3Encoding_ABR.Name : m_oCurrentSettings.MP3Encoding_Mode = MySettings.SavedSettings.eMP3EncodingMode.ABR
+            End Select
             ' VBR takes a preset, CBR and ABR a bitrate.
             Cbo_Mp3Encoding_VBR_Bits.Enabled = (sender Is Opt_MP3Encoding_VBR)
             Cbo_Mp3Encoding_CBR_ABR_Bits.Enabled = (sender IsNot Opt_MP3Encoding_VBR)
@@ -650,16 +670,25 @@ Partial Public Class FrmSettings
 
     Private Sub Track_Preset_ValueChanged(ByVal sender As Object, ByVal e As System.EventArgs) Handles Track_Preset1.ValueChanged, Track_Preset2.ValueChanged, Track_Preset3.ValueChanged, Track_Preset4.ValueChanged, Track_Preset5.ValueChanged
         Try
-            Dim iPreset As Integer = Array.IndexOf(New Object() {Track_Preset1, Track_Preset2, Track_Preset3, Track_Preset4, Track_Preset5}, sender)
-            Dim oLabel() As QUASAVIOLabel = {Lbl_Preset1_Val, Lbl_Preset2_Val, Lbl_Preset3_Val, Lbl_Preset4_Val, Lbl_Preset5_Val}
-            oLabel(iPreset).Text = CStr(DirectCast(sender, Infragistics.Win.UltraWinEditors.UltraTrackBar).Value)
+            Dim sValue As String = CStr(DirectCast(sender, Infragistics.Win.UltraWinEditors.UltraTrackBar).Value)
+            Select Case CType(sender, Control).Name
+                Case Track_Preset1.Name : Lbl_Preset1_Val.Text = sValue
+                Case Track_Preset2.Name : Lbl_Preset2_Val.Text = sValue
+                Case Track_Preset3.Name : Lbl_Preset3_Val.Text = sValue
+                Case Track_Preset4.Name : Lbl_Preset4_Val.Text = sValue
+                Case Track_Preset5.Name : Lbl_Preset5_Val.Text = sValue
+            End Select
         Catch ex As System.Exception
             RaiseQuickError(ex)
         End Try
     End Sub
 
     Private Sub Chk_FadeOut_ContinueRec_BeforeTooltipIsShown(ByVal sender As Object, ByRef Text As String) Handles Chk_FadeOut_ContinueRec.BeforeTooltipIsShown
-        Text += vbCrLf & vbCrLf & "Fade Out is set to " & m_oCurrentSettings.FadeOutSeconds & " second" & IIf(m_oCurrentSettings.FadeOutSeconds = 1, "", "s")
+        Try
+            Text += vbCrLf & vbCrLf & "Fade Out is set to " & m_oCurrentSettings.FadeOutSeconds & " second" & IIf(m_oCurrentSettings.FadeOutSeconds = 1, "", "s")
+        Catch ex As System.Exception
+            RaiseQuickError(ex)
+        End Try
     End Sub
 
     Private Sub Tab_AboutUs_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Tab_AboutUs.Paint
