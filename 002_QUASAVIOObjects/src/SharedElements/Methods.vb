@@ -46,15 +46,6 @@ Public Class Methods
         End Try
     End Sub
 
-    ''' <summary>
-    ''' Shows the control's tooltip text while the mouse is over it, if it has one; a '#' in it
-    ''' becomes a line break.
-    ''' </summary>
-    Public Shared Sub ShowTooltipWhileOver(ByVal Control As Control, ByVal TooltipText As Func(Of String))
-        AddHandler Control.MouseEnter, Sub() If TooltipText() <> String.Empty Then ShowTooltipOnControl(Control, Replace(TooltipText(), "#", vbCrLf))
-        AddHandler Control.MouseLeave, Sub() HideTooltipIfVisible(Control)
-    End Sub
-
     Public Shared Function GetCollectionFromEnum(ByVal enumObj As Type) As ComboCollection.ComboItemColl
         Dim nRetColl As ComboCollection.ComboItemColl = ComboCollection.ComboItemColl.GetBlankColl
         Dim nComboItem As ComboCollection.ComboItem

@@ -11,12 +11,42 @@ Namespace UserControls
 Public Class QUASAVIOGrid
     Inherits UltraGrid
 
-    Sub New()
-        Methods.ShowTooltipWhileOver(Me, Function() TooltipText)
+    Public Property TooltipText() As String
+        Get
+            Return m_sTooltipText
+        End Get
+        Set(ByVal value As String)
+            m_sTooltipText = value
+        End Set
+    End Property
+    Private m_sTooltipText As String
+    Public Property TooltipsAlwaysShow() As Boolean
+        Get
+            Return m_bTooltipsAlwaysShow
+        End Get
+        Set(ByVal value As Boolean)
+            m_bTooltipsAlwaysShow = value
+        End Set
+    End Property
+    Private m_bTooltipsAlwaysShow As Boolean = False
+
+    Private Sub QUASAVIOGrid_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
+        Try
+            If TooltipText <> String.Empty Then
+                Methods.ShowTooltipOnControl(Me, Replace(TooltipText, "#", vbCrLf))
+            End If
+        Catch ex As Exception
+            Methods.RaiseQuickError(ex)
+        End Try
     End Sub
 
-    Public Property TooltipText() As String
-    Public Property TooltipsAlwaysShow() As Boolean = False
+    Private Sub QUASAVIOGrid_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
+        Try
+            Methods.HideTooltipIfVisible(Me)
+        Catch ex As Exception
+            Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
 
     Private ReadOnly Property LayoutPath() As String
         Get
@@ -45,7 +75,7 @@ Public Class QUASAVIOGrid
             For Index As Integer = 0 To oColl.Count - 1
                 oItems.Add(oColl(Index))
             Next
-            oItems.Sort(Function(x, y) x.VisiblePos.CompareTo(y.VisiblePos))
+            oItems.Sort(AddressOf CompareVisiblePos)
             Dim oColumns As ColumnsCollection = e.Layout.Bands(0).Columns
             For Each oItem As MySettings.GridLayoutColumnItem In oItems
                 If oColumns.Exists(oItem.Key) Then
@@ -61,6 +91,10 @@ Public Class QUASAVIOGrid
             Methods.RaiseQuickError(ex)
         End Try
     End Sub
+
+    Private Shared Function CompareVisiblePos(ByVal x As MySettings.GridLayoutColumnItem, ByVal y As MySettings.GridLayoutColumnItem) As Integer
+        Return x.VisiblePos.CompareTo(y.VisiblePos)
+    End Function
 
     Private Sub QUASAVIOGrid_MouseClick(ByVal sender As Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles MyBase.MouseClick
         Try

@@ -10,14 +10,55 @@ Public Class QUASAVIOOptionBox
     Inherits UltraCheckEditor
 
     Sub New()
-        SharedElements.Methods.ShowTooltipWhileOver(Me, Function() TooltipText)
         ' Clicks are handled below, so a click never unchecks.
         Me.AutoCheck = False
     End Sub
 
-    Public Property GroupName() As String = String.Empty
+    Public Property GroupName() As String
+        Get
+            Return m_sGroupName
+        End Get
+        Set(ByVal value As String)
+            m_sGroupName = value
+        End Set
+    End Property
+    Private m_sGroupName As String = String.Empty
     Public Property TooltipText() As String
-    Public Property TooltipsAlwaysShow() As Boolean = False
+        Get
+            Return m_sTooltipText
+        End Get
+        Set(ByVal value As String)
+            m_sTooltipText = value
+        End Set
+    End Property
+    Private m_sTooltipText As String
+    Public Property TooltipsAlwaysShow() As Boolean
+        Get
+            Return m_bTooltipsAlwaysShow
+        End Get
+        Set(ByVal value As Boolean)
+            m_bTooltipsAlwaysShow = value
+        End Set
+    End Property
+    Private m_bTooltipsAlwaysShow As Boolean = False
+
+    Private Sub QUASAVIOOptionBox_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
+        Try
+            If TooltipText <> String.Empty Then
+                SharedElements.Methods.ShowTooltipOnControl(Me, Replace(TooltipText, "#", vbCrLf))
+            End If
+        Catch ex As Exception
+            SharedElements.Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
+
+    Private Sub QUASAVIOOptionBox_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
+        Try
+            SharedElements.Methods.HideTooltipIfVisible(Me)
+        Catch ex As Exception
+            SharedElements.Methods.RaiseQuickError(ex)
+        End Try
+    End Sub
 
     Private Sub QUASAVIOOptionBox_Click(ByVal sender As Object, ByVal e As System.EventArgs) Handles Me.Click
         Me.Checked = True
