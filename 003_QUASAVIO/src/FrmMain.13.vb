@@ -577,10 +577,10 @@ Partial Public Class FrmMain 'FrmMain - Editing
 
     Private Sub Waveform_Normalize_Callback(ByVal success As Boolean)
         Try
+            Prog_WaveFormAnalysis.Visible = False
 
             ' The old selection and zoom refer to the waveform from before the re-analysis, so the
             ' selection is cleared and the display range is set back to start at 0.
-            Prog_WaveFormAnalysis.Visible = False
             AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetSelection(False, 0, 0)
             AuSoundEditor_Editing.DisplayWaveformAnalyzer.SetDisplayRange(0, -1)
         Catch ex As Exception

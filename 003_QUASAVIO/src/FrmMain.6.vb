@@ -8,11 +8,6 @@ Partial Public Class FrmMain
 
 #Region "Recording MP3Studio"
 
-    ''' <summary>
-    ''' Also serves as the milliseconds-per-second factor in the fade-out timer, since the value is
-    ''' 1000.
-    ''' </summary>
-
 #End Region 'Recording MP3Studio
 
 #Region "AURecorder Events"

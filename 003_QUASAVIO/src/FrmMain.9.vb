@@ -14,11 +14,6 @@ Imports Infragistics.Shared
 Partial Public Class FrmMain
     Inherits System.Windows.Forms.Form
 
-    ''' <summary>
-    ''' Used below only as the factor that turns fade seconds into editor positions, so 3 seconds
-    ''' become 3000.
-    ''' </summary>
-
 #Region "Action Events"
 
 #Region "Convert"
