@@ -7,7 +7,7 @@ Namespace HTFRCOM.WebReq
     Public Class getMp3VersionInfo
 
         ''' <summary>The update address, ending in a slash.</summary>
-        Public Property Url As String = "http://www.recorder-updates.example/Recorder/"
+        Public Property Url As String
 
         Public Function CallgetMp3VersionInfo(ByVal ID As String, ByVal LicenseInfo As String, ByRef sError As String) As String
             Using oClient As New Net.WebClient

@@ -5,7 +5,7 @@ Imports System.ComponentModel
 Namespace Core
 
     ''' <summary>
-    ''' Base of the business objects. Adds the dirty flag, property change notices, an
+    ''' Base of the business objects. Adds property change notices, an
     ''' IEditableObject snapshot for bound controls, and a deep Clone. Nothing here is a public
     ''' read/write property, so none of it enters the XML files.
     ''' </summary>
@@ -18,7 +18,6 @@ Namespace Core
 
 #Region " Member Variables "
 
-        Private m_bIsDirty As Boolean = False
         ''' <summary>
         ''' NotUndoable, so a revert keeps the object's own settings and its subscribers.
         ''' </summary>
@@ -29,13 +28,6 @@ Namespace Core
 #End Region
 
 #Region " Properties "
-
-        <Browsable(False)> _
-        Public ReadOnly Property IsDirty() As Boolean
-            Get
-                Return m_bIsDirty
-            End Get
-        End Property
 
         ''' <summary>
         ''' When False, BeginEdit from a bound control takes no snapshot and CancelEdit reverts
@@ -55,8 +47,10 @@ Namespace Core
 
 #Region " Methods "
 
+        ''' <summary>
+        ''' Called by the items on each change; nothing reads a dirty flag, so none is kept.
+        ''' </summary>
         Protected Sub MarkDirty()
-            m_bIsDirty = True
         End Sub
 
         Public Custom Event PropertyChanged As PropertyChangedEventHandler Implements INotifyPropertyChanged.PropertyChanged

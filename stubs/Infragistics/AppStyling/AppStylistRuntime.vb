@@ -1,7 +1,7 @@
 ' Stand-in for Infragistics' application styling: Infragistics.Win.AppStyling.StyleManager
 ' (loading a style library file) and Infragistics.Win.AppStyling.Runtime.AppStylistRuntime
 ' (the run-time style editor). They are a styling tool and renderer; here they only let the
-' code run: the library path is remembered and the editor is not shown.
+' code run: the library file must exist and the editor is not shown.
 Namespace Infragistics.Win.AppStyling
 
     Public NotInheritable Class StyleManager
@@ -9,12 +9,8 @@ Namespace Infragistics.Win.AppStyling
         Private Sub New()
         End Sub
 
-        ''' <summary>The style library last loaded, or Nothing.</summary>
-        Public Shared ReadOnly Property StyleLibraryName() As String
-
         Public Shared Sub Load(ByVal fileName As String)
             If Not IO.File.Exists(fileName) Then Throw New IO.FileNotFoundException("Style library not found", fileName)
-            _StyleLibraryName = fileName
         End Sub
 
     End Class

@@ -126,11 +126,9 @@ Namespace Infragistics.Win.UltraWinTabControl
 
         Public Sub New(ByVal tab As UltraTab, ByVal previousSelectedTab As UltraTab)
             Me.Tab = tab
-            Me.PreviousSelectedTab = previousSelectedTab
         End Sub
 
         Public ReadOnly Property Tab() As UltraTab
-        Public ReadOnly Property PreviousSelectedTab() As UltraTab
     End Class
 
     Public Delegate Sub SelectedTabChangingEventHandler(ByVal sender As Object, ByVal e As SelectedTabChangingEventArgs)
