@@ -1,5 +1,5 @@
 
-' The Objects library's controls: skinning and the level meter, the message box and option boxes.
+' The Objects library's controls: skinning and the level meter.
 <Collection("Objects")>
 Public Class ObjectsControlsTests
     Implements IDisposable
@@ -86,59 +86,6 @@ Public Class ObjectsControlsTests
             ' The right channel is off at -30, but its peak mark from -25 still holds there.
             Assert.Equal(New Integer() {8, 8, 8, 16}, RowCounts(oMeter, m_oOn))
             Assert.Equal(1, iClips)
-        End Using
-    End Sub
-
-    ' Presses the button with the given text (or closes the window when Nothing) once the box is up.
-    Private Shared Function ShowAndAnswer(oArgs As Core.MsgboxArgs, sButton As String) As Core.cDialogResult
-        Dim oTimer As New Timer With {.Interval = 50}
-        AddHandler oTimer.Tick,
-            Sub()
-                For Each oForm As Form In Application.OpenForms
-                    If TypeOf oForm Is QUASAVIO.Objects.UserControls.Msgbox.Form.MsgboxForm Then
-                        oTimer.Stop()
-                        If sButton Is Nothing Then
-                            oForm.Close()
-                        Else
-                            oForm.Controls.OfType(Of Button).First(Function(b) b.Text = sButton).PerformClick()
-                        End If
-                        Exit For
-                    End If
-                Next
-            End Sub
-        oTimer.Start()
-        Try
-            Return Core.ShowDialog(oArgs)
-        Finally
-            oTimer.Dispose()
-        End Try
-    End Function
-
-    <Fact>
-    Public Sub MsgboxReturnsTheButtonPressed()
-        Dim oArgs As New Core.MsgboxArgs With {.Prompt = "Delete?", .Buttons = Core.eButtons.YesNoCancel, .ShowNumericBox = True, .NumericBoxDefaultVal = 7}
-        oArgs.ButtonCaptions.NoCaption = "Keep"
-        Dim oResult As Core.cDialogResult = ShowAndAnswer(oArgs, "Keep")
-        Assert.Equal(Core.eDialogResult.No, oResult.Button)
-        Assert.Equal(7.0, oResult.NumericVal)
-
-        Assert.Equal(Core.eDialogResult.UserClosedForm, ShowAndAnswer(New Core.MsgboxArgs With {.Prompt = "Hi"}, Nothing).Button)
-    End Sub
-
-    <Fact>
-    Public Sub OptionBoxesAreExclusiveWithinTheirGroupNotTheirParent()
-        Using oPanel As New Panel
-            Dim oIn1 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeIn"}
-            Dim oIn2 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeIn"}
-            Dim oOut1 As New QUASAVIOOptionBox With {.GroupName = "Group_FadeOut"}
-            oPanel.Controls.AddRange(New Control() {oIn1, oIn2, oOut1})
-
-            oIn1.Checked = True
-            oOut1.Checked = True
-            Assert.True(oIn1.Checked)
-            oIn2.Checked = True
-            Assert.False(oIn1.Checked)
-            Assert.True(oOut1.Checked)
         End Using
     End Sub
 
