@@ -68,6 +68,8 @@ Public Class SettingsTests
                       m_oApp.Form.SelectedChannelID = aOld(0)
                       m_oApp.Form.SelectedFormatID = aOld(1)
                   End Sub)
+        'The volume test that the channel's change started saves the settings when it ends
+        m_oApp.WaitFor(Function() m_oApp.Form.Cmd_PresetGain_Custom.Enabled)
     End Sub
 
     <Fact>

@@ -28,6 +28,19 @@ Namespace Infragistics.Win.Misc
             If oImageAlign.HasValue Then ImageAlign = oImageAlign.Value
         End Sub
 
+        ' Mono's label draws no line that it can't show whole; one too low for its font shows its
+        ' line clipped, as on Windows.
+        Protected Overrides Sub OnPaint(ByVal e As PaintEventArgs)
+            If ClientSize.Height >= Font.Height Then
+                MyBase.OnPaint(e)
+                Return
+            End If
+            Dim eFlags As TextFormatFlags = TextFormatFlags.SingleLine Or TextFormatFlags.NoPadding Or TextFormatFlags.VerticalCenter
+            If (TextAlign And (ContentAlignment.TopCenter Or ContentAlignment.MiddleCenter Or ContentAlignment.BottomCenter)) <> 0 Then eFlags = eFlags Or TextFormatFlags.HorizontalCenter
+            If (TextAlign And (ContentAlignment.TopRight Or ContentAlignment.MiddleRight Or ContentAlignment.BottomRight)) <> 0 Then eFlags = eFlags Or TextFormatFlags.Right
+            TextRenderer.DrawText(e.Graphics, Text, Font, ClientRectangle, If(Enabled, ForeColor, SystemColors.GrayText), eFlags)
+        End Sub
+
     End Class
 
 End Namespace
