@@ -186,6 +186,7 @@ Public Class MainWindowTests
                           For Each aField As String() In {({"Txt_MoreInfo_Artist", "Artist"}), ({"Txt_MoreInfo_Title", "Title"}), ({"Txt_MoreInfo_Mix", "Mix"}), ({"Txt_MoreInfo_Track", "3"}), ({"Txt_MoreInfo_Album", "Album"})}
                               .Recording_FileInfo.Controls.Find(aField(0), True)(0).Text = aField(1)
                           Next
+                          DirectCast(.Recording_FileInfo.Controls.Find("Cbo_MoreInfo_Genre", True)(0), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 17
                           .TabControl_Main.SelectedTab = .Tab_RecentlyRecorded.Tab
                       End With
                   End Sub)
@@ -195,6 +196,9 @@ Public Class MainWindowTests
         Dim oItem As RecordedItem = RecentlyRecorded.Cast(Of RecordedItem).Single()
         Assert.Equal("Album", oItem.Album)
         Assert.Equal(sRenamed, oItem.Path)
+        Dim oSaved As RecordedItem = DirectCast(XMLToClassConfig.LoadClass(GetType(RecordedColl)), RecordedColl).Cast(Of RecordedItem).Single()
+        Assert.Equal("Rock", oSaved.Genre)
+        Assert.Equal(17, oSaved.GenreID)
     End Sub
 
     <Fact>

@@ -7,6 +7,12 @@ Namespace Infragistics.Win.UltraWinEditors
 
         Private WithEvents m_oAppearance As New Appearance
 
+        ' Mono's standard style draws no caption in a box lower than the font's line (the designer
+        ' sizes some 14 pixels high); its system style draws it, as Infragistics does.
+        Public Sub New()
+            FlatStyle = FlatStyle.System
+        End Sub
+
         ' Shadows CheckBox.Appearance (button or normal look) with the style holder.
         Public Shadows Property Appearance() As Appearance
             Get

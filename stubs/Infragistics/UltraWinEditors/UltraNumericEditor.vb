@@ -12,6 +12,8 @@ Namespace Infragistics.Win.UltraWinEditors
         Public Sub New()
             MyBase.Maximum = Decimal.MaxValue
             MyBase.Minimum = Decimal.MinValue
+            ' Infragistics' editor has no spin buttons unless asked: the value fills the box.
+            Controls(0).Visible = False
         End Sub
 
         Public Shadows Property Value() As Object
