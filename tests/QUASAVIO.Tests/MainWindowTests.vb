@@ -188,7 +188,10 @@ Public Class MainWindowTests
                           For Each aField As String() In {({"Txt_MoreInfo_Artist", "Artist"}), ({"Txt_MoreInfo_Title", "Title"}), ({"Txt_MoreInfo_Mix", "Mix"}), ({"Txt_MoreInfo_Track", "3"}), ({"Txt_MoreInfo_Album", "Album"})}
                               .Recording_FileInfo.Controls.Find(aField(0), True)(0).Text = aField(1)
                           Next
-                          DirectCast(.Recording_FileInfo.Controls.Find("Cbo_MoreInfo_Genre", True)(0), Infragistics.Win.UltraWinEditors.UltraComboEditor).SelectedIndex = 17
+                          Dim oGenre As Infragistics.Win.UltraWinEditors.UltraComboEditor = DirectCast(.Recording_FileInfo.Controls.Find("Cbo_MoreInfo_Genre", True)(0), Infragistics.Win.UltraWinEditors.UltraComboEditor)
+                          oGenre.SelectedIndex = 17
+                          'A typed letter that names no genre is not kept
+                          oGenre.Text = "z"
                           .TabControl_Main.SelectedTab = .Tab_RecentlyRecorded.Tab
                       End With
                   End Sub)

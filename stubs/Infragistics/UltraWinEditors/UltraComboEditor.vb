@@ -152,7 +152,9 @@ Namespace Infragistics.Win.UltraWinEditors
         ' A pick changes the text before the index: the text's binding writes first, and the item's
         ' change makes the value's binding put the old value back. It is kept out until the pick's
         ' own value is written, so both bindings get the pick.
+        ' With LimitToList, typed text that names no entry reaches no binding.
         Protected Overrides Sub OnTextChanged(ByVal e As EventArgs)
+            If LimitToList AndAlso Text <> String.Empty AndAlso FindStringExact(Text) < 0 Then Return
             m_bWritingText = True
             Try
                 MyBase.OnTextChanged(e)
