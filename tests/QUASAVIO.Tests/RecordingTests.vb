@@ -223,6 +223,19 @@ Public Class RecordingTests
         Assert.Contains("Album", sMp3)
         Assert.True(m_oApp.Ui(Function() RecentlyRecorded.Exists(aFiles(0)) AndAlso m_oApp.Form.Grid_RecentlyRecorded.Rows.Cast(Of Object).Count() >= 3))
         Assert.Contains(Messages(), Function(s) s.EndsWith("Completed - Artist - Song"))
+
+        'The next take: File Details show its first output, and each item saved has its GenreID's genre
+        Dim sNext As String = StartTake()
+        m_oApp.WaitFor(Function() m_oApp.Form.Lbl_RecordingLength.Text = "00:00:01")
+        m_oApp.Ui(Sub() m_oApp.Form.Cmd_StopRecordingImmediately.PerformClick())
+        Dim sWav As String = Outputs(sNext).Except(aFiles).Single(Function(s) s.EndsWith(".wav"))
+        Threading.Thread.Sleep(1000)
+        m_oApp.WaitFor(Function() Not m_oApp.Form.Panel_IsLoading.Visible AndAlso m_oApp.Form.Panel_Playback.Enabled)
+        Assert.Equal(sWav, m_oApp.Ui(Function() DirectCast(m_oApp.Form.Recording_FileInfo.RecordedItem, RecordedItem).Path))
+        Assert.Equal(Path.GetFileName(sWav), m_oApp.Ui(Function() m_oApp.Form.Tab_FileDetails.Tab.Text))
+        Dim aSaved() As RecordedItem = DirectCast(XMLToClassConfig.LoadClass(GetType(RecordedColl)), RecordedColl).Cast(Of RecordedItem).Where(Function(o) o.Path.StartsWith(m_sDir)).ToArray()
+        Assert.Equal(6, aSaved.Length)
+        Assert.All(aSaved, Sub(o) Assert.Equal(Methods.FormatFirstLetter([Enum].GetName(GetType(ApplyMP3Tagging.Genres), o.GenreID)), o.Genre))
     End Sub
 
     <Fact>

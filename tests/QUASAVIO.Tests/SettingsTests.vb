@@ -79,6 +79,8 @@ Public Class SettingsTests
         OpenSettings(Sub(f)
                          f.TabControl_Main.SelectedTab = f.Tab_Recording.Tab
                          Dim oGrid As Infragistics.Win.UltraWinGrid.UltraGrid = f.Grid_OutputTypes
+                         'The folder's "..." button column stands right after the folder
+                         Assert.Equal(oGrid.Columns("FolderPath").DisplayIndex + 1, oGrid.Columns("PATH").DisplayIndex)
                          'WMA (the third row): only its own frequency is offered, and its description is not editable
                          oGrid.CurrentCell = GridCell(oGrid, 2, "Frequency")
                          oGrid.BeginEdit(False)

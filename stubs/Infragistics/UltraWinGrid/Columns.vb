@@ -173,7 +173,7 @@ Namespace Infragistics.Win.UltraWinGrid
                 Dim iIndex As Integer = oOld.Index
                 oGrid.Columns.RemoveAt(iIndex)
                 oGrid.Columns.Insert(iIndex, oNew)
-                oNew.DisplayIndex = Math.Min(iDisplayIndex, oGrid.Columns.Count - 1)
+                Header.VisiblePosition = iDisplayIndex
             End If
         End Sub
 

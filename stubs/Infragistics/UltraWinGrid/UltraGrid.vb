@@ -60,6 +60,7 @@ Namespace Infragistics.Win.UltraWinGrid
 
         Private m_bLayoutPending As Boolean
         Private m_iActiveRowIndex As Integer = -1
+        Private m_oActiveItem As Object
         Private m_oFollowedList As IBindingList
         Private m_oDataSource As Object
         Private ReadOnly m_oDropDown As New ContextMenuStrip
@@ -334,13 +335,16 @@ Namespace Infragistics.Win.UltraWinGrid
             End If
         End Sub
 
+        ' A row put in or taken out above the active one moves it to another index with its item: that
+        ' is no activation, as in Infragistics.
         Protected Overrides Sub OnCurrentCellChanged(ByVal e As EventArgs)
             MyBase.OnCurrentCellChanged(e)
             Dim iIndex As Integer = If(CurrentRow Is Nothing, -1, CurrentRow.Index)
-            If iIndex <> m_iActiveRowIndex Then
-                m_iActiveRowIndex = iIndex
-                If iIndex >= 0 Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
-            End If
+            Dim oItem As Object = If(CurrentRow Is Nothing, Nothing, CurrentRow.DataBoundItem)
+            Dim bActivated As Boolean = iIndex >= 0 AndAlso iIndex <> m_iActiveRowIndex AndAlso (oItem Is Nothing OrElse oItem IsNot m_oActiveItem)
+            m_iActiveRowIndex = iIndex
+            m_oActiveItem = oItem
+            If bActivated Then RaiseEvent AfterRowActivate(Me, EventArgs.Empty)
         End Sub
 
         Protected Overrides Sub OnCellDoubleClick(ByVal e As DataGridViewCellEventArgs)
