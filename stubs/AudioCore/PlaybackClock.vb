@@ -18,7 +18,7 @@ Namespace AudioCore
         Private m_iStartMs, m_iEndMs As Integer
         Private m_eState As States = States.Stopped
 
-        ''' <summary>tick gets the position about every 50 ms while playing; done runs when the end is reached. Both run on a timer thread.</summary>
+        ''' <summary>tick gets the position about every 25 ms while playing; done runs when the end is reached. Both run on a timer thread.</summary>
         Public Sub New(ByVal tick As Action(Of Integer), ByVal done As Action)
             m_oTick = tick
             m_oDone = done
@@ -45,7 +45,7 @@ Namespace AudioCore
                 m_iEndMs = toMs
                 m_oWatch.Restart()
                 m_eState = States.Playing
-                If m_oTimer Is Nothing Then m_oTimer = New Timer(AddressOf OnTimer, Nothing, 50, 50)
+                If m_oTimer Is Nothing Then m_oTimer = New Timer(AddressOf OnTimer, Nothing, 25, 25)
             End SyncLock
         End Sub
 

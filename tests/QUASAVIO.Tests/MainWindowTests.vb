@@ -235,6 +235,11 @@ Public Class MainWindowTests
                           .Cmd_Playback_Play.PerformClick()
                       End Sub)
             m_oApp.WaitFor(Function() .Cmd_Playback_Pause.Visible AndAlso GetMeterDecibels() > -30)
+            'The tone stays on the output meter while it plays, though the recorder's levels share its 75 ms window
+            For i As Integer = 1 To 8
+                Threading.Thread.Sleep(250)
+                Assert.True(GetMeterDecibels() > -30, "output meter dark at " & .AuDjStudio.GetCurrentPos() & " ms")
+            Next
             m_oApp.Ui(Sub() .Cmd_Playback_Stop.PerformClick())
             m_oApp.WaitFor(Function() .Cmd_Playback_Play.Visible AndAlso Not .Cmd_Playback_Stop.Enabled)
 
