@@ -315,8 +315,8 @@ Module ModMain
 
             Dim sArguments As String = String.Empty
             For Each sArg As String In My.Application.CommandLineArgs
-                ' Arguments are joined with single spaces, and no quotes are added.
-                sArguments += IIf(sArguments = String.Empty, "", " ") & sArg
+                ' Each argument is quoted, so one that holds spaces stays one argument.
+                sArguments += IIf(sArguments = String.Empty, "", " ") & """" & sArg & """"
             Next
 
             If m_sNewVersion <> String.Empty Then

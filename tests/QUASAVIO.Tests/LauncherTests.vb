@@ -1,5 +1,5 @@
 ' The launcher (001, MP3PreApp.exe) run as a user runs it: mono in an app folder of its own,
-' with a stand-in main program that writes the arguments it was started with to args.txt.
+' with a stand-in main program that writes the arguments it was started with to args.txt, joined by '|'.
 Public Class LauncherTests
     Implements IDisposable
 
@@ -8,7 +8,7 @@ Public Class LauncherTests
     Public Sub New()
         Directory.CreateDirectory(Path.Combine(m_sApp, "Settings"))
         File.Copy(Path.Combine(AppDomain.CurrentDomain.BaseDirectory, "MP3PreApp.exe"), Path.Combine(m_sApp, "MP3PreApp.exe"))
-        File.WriteAllText(Path.Combine(m_sApp, "MP3StudioV3.exe"), "#!/bin/sh" & vbLf & "echo ""$@"" > ""$(dirname ""$0"")/args.txt""" & vbLf)
+        File.WriteAllText(Path.Combine(m_sApp, "MP3StudioV3.exe"), "#!/bin/sh" & vbLf & "IFS='|'; echo ""$*"" > ""$(dirname ""$0"")/args.txt""" & vbLf)
         Process.Start("chmod", "+x """ & Path.Combine(m_sApp, "MP3StudioV3.exe") & """").WaitForExit()
         WriteVersion("1.0.0.0")
     End Sub
@@ -53,7 +53,7 @@ Public Class LauncherTests
 
     <Fact>
     Public Sub StartsMainProgramWithItsArgumentsAndLogsEachStep()
-        Assert.Equal("song.mp3 /x", RunLauncher("song.mp3 /x"))
+        Assert.Equal("my song.mp3|/x", RunLauncher("""my song.mp3"" /x"))
         Assert.Contains("QUASAVIO PreApp Started", Log)
         Assert.Contains("RunApplication Started", Log)
     End Sub
@@ -64,7 +64,7 @@ Public Class LauncherTests
         Package("1.1.5")
         Directory.CreateDirectory(Path.Combine(m_sApp, "Settings", "VersionInfo", "junk"))
 
-        Assert.Equal("a /NewVer 1.2.0", RunLauncher("a"))
+        Assert.Equal("a|/NewVer|1.2.0", RunLauncher("a"))
         Assert.Equal("1.2.0", File.ReadAllText(Path.Combine(m_sApp, "Skins", "skin.txt")))
         Assert.NotEqual("new launcher", File.ReadAllText(Path.Combine(m_sApp, "MP3PreApp.exe")))
         Assert.Contains("<VersionInfo>1.2.0</VersionInfo>", File.ReadAllText(Path.Combine(m_sApp, "Settings", "version.htf")))
