@@ -107,7 +107,13 @@ Public Class DirectoryColl
 
     Public ReadOnly Property FileCount() As Integer
         Get
-            Return List.Count
+            Dim iCount As Integer = 0
+            If m_oDic IsNot Nothing Then
+                For Each oLevel As FileCollection In m_oDic.Values
+                    iCount += oLevel.Count
+                Next
+            End If
+            Return iCount
         End Get
     End Property
 

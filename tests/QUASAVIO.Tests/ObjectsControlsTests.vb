@@ -24,8 +24,8 @@ Public Class ObjectsControlsTests
     End Sub
 
     ' Levels 0 (the clip level), -10, -20 and -30, with one entry that is not a number; rows
-    ' 4 px high, 2 px apart, starting 2 px down.
-    Private Sub WriteSkin()
+    ' 4 px high, 2 px apart, starting iPadding px down.
+    Private Sub WriteSkin(Optional iPadding As Integer = 2)
         Directory.CreateDirectory(Path.Combine(m_sDir, "Images"))
         WriteImage("on.png", 8, 4, m_oOn)
         WriteImage("off.png", 8, 4, m_oOff)
@@ -35,7 +35,7 @@ Public Class ObjectsControlsTests
         File.WriteAllText(Path.Combine(m_sDir, "Skin.xml"),
             "<?xml version=""1.0""?><SkinInfo><SkinTitle>Test</SkinTitle>" &
             "<VUMeterImageName>on.png</VUMeterImageName><VUMeterOffImageName>off.png</VUMeterOffImageName>" &
-            "<VUMeterImageHeight>4</VUMeterImageHeight><VUMeterImagePadding>2</VUMeterImagePadding>" &
+            "<VUMeterImageHeight>4</VUMeterImageHeight><VUMeterImagePadding>" & iPadding & "</VUMeterImagePadding>" &
             "<VUMeterHeightBetweenLevels>2</VUMeterHeightBetweenLevels>" &
             "<VUMeterLevels>-10,0/Clip/1,-30,loud,-20</VUMeterLevels>" &
             "<SilenceDetectionImgStart>mark.png</SilenceDetectionImgStart><SilenceDetectionImgStartOver>markover.png</SilenceDetectionImgStartOver>" &
@@ -86,6 +86,36 @@ Public Class ObjectsControlsTests
             ' The right channel is off at -30, but its peak mark from -25 still holds there.
             Assert.Equal(New Integer() {8, 8, 8, 16}, RowCounts(oMeter, m_oOn))
             Assert.Equal(1, iClips)
+
+            ' Shown, with no input for a second the meter's timer feeds silence in, on the meter's own thread
+            oForm.Show()
+            Dim aThreads As New List(Of Integer)
+            AddHandler oMeter.Invalidated, Sub() aThreads.Add(Threading.Thread.CurrentThread.ManagedThreadId)
+            Dim dtEnd As Date = Now.AddMilliseconds(1500)
+            Do While Now < dtEnd
+                Application.DoEvents()
+                Threading.Thread.Sleep(10)
+            Loop
+            Assert.NotEmpty(aThreads)
+            Assert.All(aThreads, Sub(i) Assert.Equal(Threading.Thread.CurrentThread.ManagedThreadId, i))
+
+            ' The silence marker sits on the saved level's row; hovering leaves it, a drag moves it
+            Dim oMarker As PictureBox = oMeter.Controls.OfType(Of PictureBox)().Single()
+            Dim Mouse = Sub(sEvent As String, eButtons As MouseButtons, iY As Integer) GetType(Control).GetMethod(sEvent, Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Instance).Invoke(oMarker, New Object() {New MouseEventArgs(eButtons, 0, 1, iY, 0)})
+            Assert.Equal(2, oMarker.Top)
+            Mouse("OnMouseMove", MouseButtons.None, 14)
+            Assert.Equal(0, SharedElements.Objects.MySettings.SilenceDetectionLevelStart)
+            Mouse("OnMouseDown", MouseButtons.Left, 1)
+            Mouse("OnMouseMove", MouseButtons.Left, 14)
+            Mouse("OnMouseUp", MouseButtons.Left, 14)
+            Assert.Equal(-20, SharedElements.Objects.MySettings.SilenceDetectionLevelStart)
+            Assert.Equal(14, oMarker.Top)
+
+            ' A skin with other rows places the marker on the same level's new row
+            WriteSkin(6)
+            SkinningManager.ApplySkin(m_sDir, oForm)
+            RowCounts(oMeter, m_oOff)
+            Assert.Equal(18, oMarker.Top)
         End Using
     End Sub
 

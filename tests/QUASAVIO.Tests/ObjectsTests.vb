@@ -135,7 +135,7 @@ Public Class ObjectsTests
     End Sub
 
     <Fact>
-    Public Sub UnZipFilesSkipsEntriesOutsideTheTargetFolder()
+    Public Sub UnZipFilesMakesTheFoldersOfItsFilesAndSkipsEntriesOutsideTheTargetFolder()
         Dim sZip As String = Path.Combine(m_sDir, "skin.zip")
         Using oZip As New ICSharpCode.SharpZipLib.Zip.ZipOutputStream(File.Create(sZip))
             For Each sName As String In New String() {"Skin/Skin.xml", "../evil.txt"}
@@ -145,13 +145,25 @@ Public Class ObjectsTests
             Next
         End Using
         Dim sOut As String = Path.Combine(m_sDir, "out")
-        Directory.CreateDirectory(Path.Combine(sOut, "Skin"))
+        Directory.CreateDirectory(sOut)
 
         Dim sFiles() As String = Methods.UnZipFiles(sZip, sOut)
 
         Assert.Single(sFiles)
         Assert.Equal("Skin/Skin.xml", File.ReadAllText(Path.Combine(sOut, "Skin", "Skin.xml")))
         Assert.False(File.Exists(Path.Combine(m_sDir, "evil.txt")))
+        'The listing of the unpacked folder counts the file one level down
+        Dim oListing As New DirectoryColl
+        oListing.PopulateFileList(New DirectoryInfo(sOut), 1, Nothing)
+        Assert.Equal(1, oListing.FileCount)
+    End Sub
+
+    <Fact>
+    Public Sub FontInfoMarshalsItselfToNativeMemory()
+        Dim oFont As New FontCache.FontInfo("Main") With {.FontName = "Arial.ttf", .FontSize = 12}
+        Dim pNative As IntPtr = oFont.MarshalManagedToNative(Nothing)
+        Assert.NotEqual(IntPtr.Zero, pNative)
+        oFont.CleanUpNativeData(pNative)
     End Sub
 
     <Fact>

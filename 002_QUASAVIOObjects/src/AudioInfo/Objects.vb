@@ -264,7 +264,7 @@ Namespace UserControls
 
         Public ReadOnly Property EnabledRestrictionCount() As Integer
             Get
-                Return System.Threading.Interlocked.Read(Me.m_iEnabledRestrictions)
+                Return System.Threading.Interlocked.CompareExchange(Me.m_iEnabledRestrictions, 0, 0)
             End Get
         End Property
 

@@ -79,7 +79,7 @@ Namespace AudioInfo
                 Case "M4A" : Return True
                 Case "AC3" : Return True
                 Case "FLAC" : Return True
-                Case "WavPack" : Return True
+                Case "WAVPACK" : Return True
                 Case "ALAC" : Return True
                 Case "WAV" : Return True
                 Case "OGG" : Return True

@@ -156,10 +156,7 @@ Namespace Core
         Public ReadOnly Property IsStarted() As Boolean
             Get
                 Dim iStarted As Integer
-                Dim lStar As Long = m_iIsStarted
-                Dim lVal As Long = System.Threading.Interlocked.Read(lStar)
-                m_iIsStarted = CType(lStar, Integer)
-                iStarted = CType(lVal, Integer)
+                iStarted = System.Threading.Interlocked.CompareExchange(m_iIsStarted, 0, 0)
 
                 Return IIf(iStarted = 1, True, False)
             End Get
@@ -180,20 +177,14 @@ Namespace Core
         ''' Only moves 0 to 1. Calling it again leaves the value at 1.
         ''' </summary>
         Public Sub Started()
-            If m_iIsStarted = 0 Then
-
-                System.Threading.Interlocked.Increment(m_iIsStarted)
-
-            End If
+            System.Threading.Interlocked.CompareExchange(m_iIsStarted, 1, 0)
         End Sub
 
         ''' <summary>
         ''' Only moves 1 to 0, so the value never goes below 0.
         ''' </summary>
         Public Sub Finished()
-            If m_iIsStarted = 1 Then
-                System.Threading.Interlocked.Decrement(m_iIsStarted)
-            End If
+            System.Threading.Interlocked.CompareExchange(m_iIsStarted, 0, 1)
         End Sub
 
         Friend Shared Function GetNewItem(ByVal Child As AudioInfo.RecordedItem, ByVal StopArgs As AudioInfo.StopRecordingArgs) As RecordedJobQueItem

@@ -39,6 +39,7 @@ Namespace FontCache
         Function GetNativeDataSize() As Integer
     End Interface
 
+    <StructLayout(LayoutKind.Sequential)> _
     Public Class FontInfo
         Implements ICustomMarshaler
 

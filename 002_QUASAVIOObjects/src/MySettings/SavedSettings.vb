@@ -313,6 +313,7 @@ Namespace MySettings
 
         End With
 
+        Return True
     End Function
 
 End Class

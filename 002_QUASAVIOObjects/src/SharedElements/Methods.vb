@@ -85,7 +85,7 @@ Public Class Methods
             Else
                 nCapitalizeNext = False
             End If
-            If nIndex + 1 < Len(s) Then
+            If nIndex + 1 <= Len(s) Then
                 Dim sTempNextChar As String = Mid(s, nIndex + 1, 1)
                 nBar2 = ((Asc(UCase(sTempNextChar)) >= 65) And (Asc(UCase(sTempNextChar)) <= 90)) Or IsNumeric(sTempNextChar) Or Asc(sTempNextChar) = 32
                 If nBar2 Then
@@ -518,6 +518,8 @@ Public Class Methods
                                     Directory.CreateDirectory(sFilePath)
                                 End If
                             ElseIf IsPathInsideFolder(sFolder, sFolder & theEntry.Name) Then
+                                ' A file's folder may have no entry of its own in the zip.
+                                Directory.CreateDirectory(Path.GetDirectoryName(sFolder & theEntry.Name))
                                 Using streamWriter As New FileStream(sFolder & theEntry.Name, _
                                     FileMode.Create, FileAccess.ReadWrite, FileShare.None, 2048)
                                     Do

@@ -280,6 +280,7 @@ Namespace Skinning
                             .ThumbPressedAppearance.BackColor = Color.Transparent
                         End If
                         If ImgMouseDownPath <> String.Empty Then
+                            If .ThumbPressedAppearance.Image IsNot Nothing Then .ThumbPressedAppearance.Image.Dispose()
                             .ThumbPressedAppearance.Image = New System.Drawing.Bitmap(ImgMouseDownPath)
                             .ThumbPressedAppearance.BackColor = Color.Transparent
                         End If

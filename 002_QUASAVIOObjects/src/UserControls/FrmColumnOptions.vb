@@ -17,7 +17,7 @@ Namespace UserControls
 
         Private Sub FrmColumnOptions_Load(ByVal sender As System.Object, ByVal e As System.EventArgs) Handles Me.Load
             Try
-                Me.PropertyGrid.SelectedObject = m_oGrid
+                Me.PropertyGrid.SelectedObject = m_oColumn
                 Me.Txt_Description.Text = Me.m_oColumn.Header.Caption
                 Me.Txt_Format.Text = m_oColumn.Format
             Catch ex As Exception

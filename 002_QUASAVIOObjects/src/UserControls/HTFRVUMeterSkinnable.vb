@@ -466,6 +466,7 @@ Partial Public Class HTFRVUMeterSkinnable
         Me.m_oCentreColumnRect = Nothing
         Me.m_oRightColumnRect = Nothing
         Me.m_bVUMeterPaintedInit = False
+        Me.m_iSilenceDetectionSnapToLevelCurrent = -255
         Me.m_oCurrentSkin = Skin
         Me.m_iDecibelLabelsWidth = -1
         Me.m_bIsVUMeterInitialised = True
@@ -555,8 +556,8 @@ Partial Public Class HTFRVUMeterSkinnable
     End Sub
     Private WithEvents m_oTimer As Timers.Timer = Nothing
     ''' <summary>
-    ''' Created once. With no SynchronizingObject, Elapsed runs on a thread-pool thread rather than
-    ''' the UI thread.
+    ''' Created once. SynchronizingObject = Me raises Elapsed on the control's thread, so the peak
+    ''' fields, SetValue and its events stay on the UI thread.
     ''' </summary>
     Private Sub StartMaxDbTimer()
 
@@ -566,7 +567,7 @@ Partial Public Class HTFRVUMeterSkinnable
             With Me.m_oTimer
                 .AutoReset = True
                 .Interval = 20
-                .SynchronizingObject = Nothing
+                .SynchronizingObject = Me
                 .Start()
             End With
 
@@ -829,8 +830,8 @@ Partial Public Class HTFRVUMeterSkinnable
     Private Sub Pic_SilenceDetection_MouseMove(ByVal sender As System.Object, ByVal e As System.Windows.Forms.MouseEventArgs) Handles Pic_SilenceDetection.MouseMove
         Try
             ' e.Y is relative to the marker, so adding its Top gives control coordinates to
-            ' compare with the row rectangles.
-            Me.MouseMove_SnapToPoint(New Point(e.X, e.Y + Me.Pic_SilenceDetection.Top))
+            ' compare with the row rectangles. Only a drag (button held on the marker) moves it.
+            If Me.m_bSilenceIsMouseDown Then Me.MouseMove_SnapToPoint(New Point(e.X, e.Y + Me.Pic_SilenceDetection.Top))
         Catch ex As Exception
             RaiseQuickError(ex)
         End Try

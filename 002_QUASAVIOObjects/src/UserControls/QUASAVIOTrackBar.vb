@@ -38,9 +38,9 @@ Public Class QUASAVIOTrackbar
             If m_oImageOrig Is Nothing Then
                 m_oImageOrig = Me.ThumbAppearance.Image
             End If
-            ' Both images are required. Without a disabled image the thumb is left untouched.
-            If m_oImageDisabled IsNot Nothing AndAlso m_oImageOrig IsNot Nothing Then
-                If Me.Enabled = True Then
+            ' Without a disabled image the original thumb image is shown, also when disabled.
+            If m_oImageOrig IsNot Nothing Then
+                If Me.Enabled = True OrElse m_oImageDisabled Is Nothing Then
                     Me.ThumbAppearance.Image = m_oImageOrig
                 Else
                     Me.ThumbAppearance.Image = m_oImageDisabled

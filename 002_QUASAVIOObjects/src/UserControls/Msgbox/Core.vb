@@ -59,6 +59,7 @@ Namespace UserControls.Msgbox
                                                                     sUsername, _
                                                                     sPassword, _
                                                                     sTextboxVal)
+                MsgboxForm.Dispose()
 
                 Return ReturnArgs
 
