@@ -174,7 +174,7 @@ Partial Public Class FrmMain
                             iPosForward_New = iPosForward_New - iSubtractFromCurrentPos
                         End If
 
-                        .SeekSound(iPosForward_New)
+                        If .SeekSound(iPosForward_New) <> AudioSoundEditor.enumErrorCodes.None Then Throw New Exception("Waveform SeekSound failed: " & AuSoundEditor_Editing.LastError)
                         LogToFile("   Current Player Pos: " & iPosForward_New)
                         LogToFile("   Rounding to whole number. subtracting: " & iSubtractFromCurrentPos)
                         RefreshPlaybackPosition()
@@ -244,6 +244,8 @@ Partial Public Class FrmMain
                         If iSubtractFromCurrentPos > 0 Then
                             iPosBack_New = iPosBack_New - iSubtractFromCurrentPos
                         End If
+                        ' Fewer seconds played than the skip goes back to the start.
+                        If iPosBack_New < 0 Then iPosBack_New = 0
 
                         ' A failed seek raises here, before the log lines and the refresh run.
                         If .SeekSound(iPosBack_New) <> AudioSoundEditor.enumErrorCodes.None Then Throw New Exception("Waveform SeekSound failed: " & AuSoundEditor_Editing.LastError)
@@ -532,13 +534,16 @@ Partial Public Class FrmMain
                     RefreshPlaybackPosition()
                 Finally
                     m_bTrackbarChangingAuto = False
+                    ' The user's value is used once, so a later release without a change does not seek.
+                    m_iTrackbarPlayback_LastValueChange = -1
                 End Try
             End If
-            ' The dragging flag is cleared after the seek, so no timer refresh can move the thumb
-            ' between release and the seek.
-            m_bIsTrackbarPlayback_Dragging = False
         Catch ex As Exception
             QUASAVIO.Objects.SharedElements.Methods.RaiseQuickError(ex)
+        Finally
+            ' The dragging flag is cleared after the seek, so no timer refresh can move the thumb
+            ' between release and the seek; a failed seek clears it too.
+            m_bIsTrackbarPlayback_Dragging = False
         End Try
     End Sub
 

@@ -42,7 +42,7 @@ Partial Public Class FrmMain 'FrmMain - Editing
     Private Sub AuSoundEditor_Editing_SoundExportDone(ByVal sender As Object, ByVal e As AudioSoundEditor.SoundExportDoneEventArgs) Handles AuSoundEditor_Editing.SoundExportDone
         AsyncEventStatus(AsyncEditorEventItem.eEventType.eExporting).Stopped()
         If e.nResult <> AudioSoundEditor.enumErrorCodes.AU_NO_ERROR Then
-            AsyncEventStatus(AsyncEditorEventItem.eEventType.eEditing).LastError = GetLastAUEditorError(AuSoundEditor_Editing) & "."
+            AsyncEventStatus(AsyncEditorEventItem.eEventType.eExporting).LastError = GetLastAUEditorError(AuSoundEditor_Editing) & "."
         End If
         Console.WriteLine("Sound Exporting 2 Done!")
 

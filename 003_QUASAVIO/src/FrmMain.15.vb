@@ -271,7 +271,7 @@ Partial Public Class FrmMain
         Try
             Dim WebRequest As System.Net.HttpWebRequest
 
-            WebRequest = System.Net.WebRequest.Create("http://www.recorder-updates.example/Recorder/VersionInfo/versioninfo.txt")
+            WebRequest = System.Net.WebRequest.Create("https://www.recorder-updates.example/Recorder/VersionInfo/versioninfo.txt")
             With WebRequest
                 .Accept = "*/*"
                 .AllowAutoRedirect = True
@@ -310,7 +310,7 @@ Partial Public Class FrmMain
                 cLocalFile &= IIf(Strings.Right(cLocalFile, 1) = "\", "", "\")
                 cLocalFile &= cZipFileName
 
-                cZipFile = "http://www.recorder-updates.example/Recorder/" & cZipFileName
+                cZipFile = "https://www.recorder-updates.example/Recorder/" & cZipFileName
 
                 LogToFile("Version is higher (Current Ver: " & CurrentVersion & ") - Upgrading")
 

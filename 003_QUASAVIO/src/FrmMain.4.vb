@@ -486,9 +486,11 @@ Partial Public Class FrmMain
 
             'Initialize the Audio DJ Studio sound system
             Try
-                ' The retry on device 0 runs only when this call throws. If the retry also throws,
-                ' the exception is wrapped by the outer handler.
-                AuDjStudio.InitSoundSystem(1, MySettings.SelectedPlaybackDeviceID, 0, 0, 0, -1)
+                ' The retry on device 0 runs when this call returns an error or throws. If the
+                ' retry throws, the exception is wrapped by the outer handler.
+                If AuDjStudio.InitSoundSystem(1, MySettings.SelectedPlaybackDeviceID, 0, 0, 0, -1) <> AudioDjStudio.enumErrorCodes.ERROR_NO_ERROR Then
+                    AuDjStudio.InitSoundSystem(1, 0, 0, 0, 0, -1)
+                End If
             Catch ex As Exception
                 'try to use default sound card if defined one cannot be found.
                 AuDjStudio.InitSoundSystem(1, 0, 0, 0, 0, -1)

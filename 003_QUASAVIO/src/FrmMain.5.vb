@@ -188,7 +188,7 @@ Partial Public Class FrmMain
 
                 If Double.IsInfinity(.Volume_DecibelsWithGainLeft) = False Then
                     m_oDebugCollectionAvgOutput_L.Add(.Volume_DecibelsWithGainLeft)
-                    If m_oDebugCollectionAvgOutput_L.Count > 20 Then m_oDebugCollectionAvgOutput_L.Remove(1)
+                    If m_oDebugCollectionAvgOutput_L.Count > 50 Then m_oDebugCollectionAvgOutput_L.Remove(1)
                 End If
                 .VolumeWithGain_Col_L = m_oDebugCollectionAvgOutput_L
                 If Double.IsInfinity(.Volume_DecibelsWithGainRight) = False Then
@@ -424,9 +424,13 @@ Partial Public Class FrmMain
             ' needlessly.
             If m_bFakeClipping = value Then Exit Property
             m_bFakeClipping = value
-            ' The output averaging is cleared so readings gathered under the old setting cannot
-            ' trigger the hint.
+            ' The input and output averaging are cleared so readings gathered under the old setting
+            ' cannot trigger the hint.
             ClearDecibelAverages_Output()
+            m_oLeftChannelCollInput.Clear()
+            m_iLeftChannelSumInput = 0
+            m_oRightChannelCollInput.Clear()
+            m_iRightChannelSumInput = 0
         End Set
     End Property
     ''' <summary>

@@ -362,6 +362,7 @@ Partial Public Class FrmMain
                               dcCoordinates(2) + rcDest.X, dcCoordinates(3) + rcDest.Y, _
                               iMinSize + rcDest.X, iMinSize + rcDest.Y)
             End If
+            PrevPen.Dispose()
 
         Catch ex As Exception
             RaiseQuickError(ex)

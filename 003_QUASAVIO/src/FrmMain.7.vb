@@ -161,7 +161,10 @@ Partial Public Class FrmMain
    Private Sub m_oTimer_RecordingInfo_Elapsed(ByVal sender As Object, ByVal e As ElapsedEventArgs) Handles m_oTimer_RecordingInfo.Elapsed
       Try
          '  If no eRecordingStatus.LiveRecording is running then
-         If RecordingStatus <> eRecordingStatus.LiveRecording Then DirectCast(sender, System.Timers.Timer).Stop()
+         If RecordingStatus <> eRecordingStatus.LiveRecording Then
+            DirectCast(sender, System.Timers.Timer).Stop()
+            Exit Try
+         End If
 
          '  Ok still recording
          '  Has it started counting yet ?
@@ -316,10 +319,9 @@ Partial Public Class FrmMain
 
       Try
          Console.WriteLine("ThreadID: " & Thread.CurrentThread.ManagedThreadId & " running m_oSemRunningLoadItemList.WaitOne")
-         ' WaitOne(0) does not block. If another worker already holds this semaphore, this thread
-         ' exits at once, and the running worker picks up the new request on its next pass of the
-         ' loop.
-         If m_oSemRunningLoadItemList.WaitOne(0) Then
+         ' If another worker already holds this semaphore, this thread waits for it to finish and
+         ' then loads any request that the running worker's loop did not pick up.
+         If m_oSemRunningLoadItemList.WaitOne() Then
 
             Dim bMakeTabVisible As Boolean = False
             Dim oChild As Infragistics.Win.UltraWinGrid.UltraGridRow = Nothing
@@ -561,6 +563,7 @@ Partial Public Class FrmMain
          oDialog.PresetButtonsize = Cmd_PresetGain_1.Size
          oDialog.IsRegistration = IsRegistration
          oDialog.ShowDialog(Me)
+         oDialog.Dispose()
          ' Rebound because the dialog may have changed MySettings.
          BindingSource_Settings.DataSource = MySettings
 

@@ -574,8 +574,13 @@ Partial Public Class FrmMain
 
         Try
 
-            ' The row is found by reference on the calling thread before marshalling, and then
-            ' passed to the UI thread.
+            If MDIForm.InvokeRequired Then
+                Dim d As New del_SelectedRowInRecordedGrid(AddressOf SelectedRowInRecordedGrid)
+                MDIForm.Invoke(d, New Object() {Child, Row})
+                Exit Try
+            End If
+
+            ' The row is found by reference on the UI thread, after marshalling.
             If Row Is Nothing Then
                 For Each rw As UltraGridRow In Me.Grid_RecentlyRecorded.Rows
                     If rw.ListObject Is Child Then
@@ -583,12 +588,6 @@ Partial Public Class FrmMain
                         Exit For
                     End If
                 Next
-            End If
-
-            If MDIForm.InvokeRequired Then
-                Dim d As New del_SelectedRowInRecordedGrid(AddressOf SelectedRowInRecordedGrid)
-                MDIForm.Invoke(d, New Object() {Child, Row})
-                Exit Try
             End If
 
             Row.Activate()

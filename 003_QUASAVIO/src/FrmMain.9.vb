@@ -53,7 +53,7 @@ Partial Public Class FrmMain
                     If .Effects.VolumeAutomationPointAddNew(AddSilenceMs, iMin, eFadeInCurveType, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeIn / FadeInSecs / VolumeAutomationPointAddNew / 1) - " & GetLastAUEditorError(Editor))
                     End If
-                    If .Effects.VolumeAutomationPointAddNew((iFadeInVal * m_cMaxGainAllowed), 100, enumVolumeCurves.NONE, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
+                    If .Effects.VolumeAutomationPointAddNew((iFadeInVal * m_cMaxGainAllowed) + AddSilenceMs, 100, enumVolumeCurves.NONE, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeIn / FadeInSecs / VolumeAutomationPointAddNew / " & iFadeInVal & ") - " & GetLastAUEditorError(Editor))
                     End If
                     LogToFile("   FadeIn Seconds Finished")

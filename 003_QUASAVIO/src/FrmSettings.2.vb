@@ -236,7 +236,7 @@ Partial Public Class FrmSettings
             With Cbo_PlaybackDevice
                 oMainForm = DirectCast(SharedElements.Objects.MDIForm, FrmMain)
                 If .SelectedIndex > -1 Then
-                    If .Items(.SelectedIndex).DataValue <> oMainForm.SelectedDeviceID Then
+                    If .Items(.SelectedIndex).DataValue <> m_oCurrentSettings.SelectedPlaybackDeviceID Then
                         'Update system
                         oMainForm.AuDjStudio.StreamOutputDeviceSet(0, CShort(.Items(.SelectedIndex).DataValue))
 

@@ -422,7 +422,7 @@ End Class
     ''' <summary>
     ''' Where new versions are published: VersionInfo/versioninfo.txt and &lt;version&gt;.zip.
     ''' </summary>
-    Private m_sUpdateAddress As String = "http://www.recorder-updates.example/Recorder/"
+    Private m_sUpdateAddress As String = "https://www.recorder-updates.example/Recorder/"
     Private m_iPreviewStartSeconds As Integer = 10
     Private m_iPreviewEndSeconds As Integer = 10
 
