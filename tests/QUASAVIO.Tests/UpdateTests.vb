@@ -1,4 +1,4 @@
-' The check for a new version (FrmMain.15.vb) against the update folder on this machine that the
+' The check for a new version (FrmMain.EnumsAndUpdates.vb) against the update folder on this machine that the
 ' settings' UpdateAddress names (MainWindowFixture.UpdateFolder).
 <Collection("Main window")>
 Public Class UpdateTests
