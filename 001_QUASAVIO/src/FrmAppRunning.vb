@@ -32,11 +32,11 @@ Public Class FrmAppRunning
         Catch ex As Exception
         Finally
             'free up the form here
-            Dim RealCosm_Callback As New del_WaitForProcessToClose_Callback(AddressOf WaitForProcessToClose_Callback)
+            Dim oCallback As New del_WaitForProcessToClose_Callback(AddressOf WaitForProcessToClose_Callback)
             ' Invoke runs the callback on the UI thread; it is skipped once the form is disposed,
             ' because Invoke needs a live window handle.
             If Not Me.IsDisposed Then
-                Me.Invoke(RealCosm_Callback, success)
+                Me.Invoke(oCallback, success)
             End If
         End Try
     End Sub
@@ -47,9 +47,7 @@ Public Class FrmAppRunning
     End Sub
 
     Friend Shared Function IsProcessRunning() As Boolean
-        Dim aProcessList() As System.Diagnostics.Process
-        aProcessList = GetMainAppProcesses()
-        Return (aProcessList.Length > 0)
+        Return GetMainAppProcesses().Length > 0
     End Function
 
     ' The main program's processes by name, as Windows lists them; under Mono the process is
@@ -60,9 +58,9 @@ Public Class FrmAppRunning
         If aProcessList.Length <> 0 Then Return aProcessList
         Dim oMonoList As New List(Of System.Diagnostics.Process)
         For Each oProcess As System.Diagnostics.Process In System.Diagnostics.Process.GetProcesses()
-            Dim sCommandLine As String = "/proc/" & oProcess.Id & "/cmdline"
+            Dim sCmdLineFile As String = "/proc/" & oProcess.Id & "/cmdline"
             Try
-                If System.IO.File.Exists(sCommandLine) AndAlso Array.Exists(System.IO.File.ReadAllText(sCommandLine).Split(ChrW(0)), AddressOf IsMainAppPath) Then
+                If System.IO.File.Exists(sCmdLineFile) AndAlso Array.Exists(System.IO.File.ReadAllText(sCmdLineFile).Split(ChrW(0)), AddressOf IsMainAppPath) Then
                     oMonoList.Add(oProcess)
                 End If
             Catch ex As System.IO.IOException

@@ -13,10 +13,9 @@ Module ModMain
 
 
             If FrmAppRunning.IsProcessRunning Then
-                Dim oFarRunning As New FrmAppRunning()
-                Dim eDialogResult As DialogResult = oFarRunning.ShowDialog()
+                Dim oFrmAppRunning As New FrmAppRunning()
 
-                If eDialogResult <> DialogResult.OK Then
+                If oFrmAppRunning.ShowDialog() <> DialogResult.OK Then
                     ' Exit Sub still runs the Finally block, so this flag must be cleared first or
                     ' the main application would start anyway.
                     bRunApp = False
@@ -104,8 +103,7 @@ Module ModMain
     ''' Nothing.
     ''' </summary>
     Private Function GetXMLNodeByPath(ByVal Nodes As Xml.XmlNodeList, ByVal Path As String) As Xml.XmlNode
-        Dim sPath As String = Path
-        Dim aPath() As String = sPath.Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries)
+        Dim aPath() As String = Path.Split(New Char() {"/"c}, StringSplitOptions.RemoveEmptyEntries)
         Dim oXMLNode As Xml.XmlNode = Nothing
         Dim oXMLNodes As Xml.XmlNodeList = Nodes
 
@@ -190,11 +188,10 @@ Module ModMain
 
     Private Sub ClearLogFile()
         'Delete logfile after 12 hours
-        Dim sFile As String = GetLogToFilePath
-        Dim oFileInfo As New IO.FileInfo(sFile)
+        Dim oFileInfo As New IO.FileInfo(GetLogToFilePath)
         If oFileInfo.Exists Then
             ' The age is measured from the file's creation time, not from its last write.
-            If (Now - oFileInfo.CreationTime).TotalHours > (12) Then
+            If (Now - oFileInfo.CreationTime).TotalHours > 12 Then
                 oFileInfo.Delete()
             End If
         End If
