@@ -353,7 +353,7 @@ Namespace UserControls
         End Property
         Private m_bTooltipsAlwaysShow As Boolean
 
-        Private Sub QUASAVIOButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
+        Private Sub QUASAVIOCheckEditor_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
             Try
                 If TooltipText <> String.Empty Then
                     Dim sText As String = TooltipText
@@ -366,7 +366,7 @@ Namespace UserControls
             End Try
         End Sub
 
-        Private Sub QUASAVIOButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
+        Private Sub QUASAVIOCheckEditor_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
             Try
                 SharedElements.Methods.HideTooltipIfVisible(Me)
             Catch ex As Exception
@@ -407,7 +407,7 @@ Namespace UserControls
         End Property
         Private m_bTooltipsAlwaysShow As Boolean
 
-        Private Sub QUASAVIOButton_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
+        Private Sub QUASAVIOComboEditor_MouseEnter(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseEnter
             Try
                 If TooltipText <> String.Empty Then
                     Dim sText As String = TooltipText
@@ -420,7 +420,7 @@ Namespace UserControls
             End Try
         End Sub
 
-        Private Sub QUASAVIOButton_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
+        Private Sub QUASAVIOComboEditor_MouseLeave(ByVal sender As Object, ByVal e As System.EventArgs) Handles MyBase.MouseLeave
             Try
                 SharedElements.Methods.HideTooltipIfVisible(Me)
             Catch ex As Exception
@@ -476,8 +476,7 @@ Namespace ComboCollection
         End Function
 
         Public Shared Function GetBlankColl() As ComboItemColl
-            Dim oColl As New ComboItemColl()
-            Return oColl
+            Return New ComboItemColl()
         End Function
 
     End Class

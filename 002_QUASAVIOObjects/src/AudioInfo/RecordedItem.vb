@@ -137,34 +137,34 @@ Namespace AudioInfo
     ''' </summary>
     Public ReadOnly Property SaveAsFilename() As String
         Get
-            Dim sS As String = String.Empty
+            Dim sFileName As String = String.Empty
             Dim sArtist As String = CType(IIf(Me.Artist = String.Empty, String.Empty, Me.Artist), String)
             Dim sTitle As String = CType(IIf(Me.Title = String.Empty, String.Empty, Me.Title), String)
             Dim sMix As String = CType(IIf(Me.Mix = String.Empty, String.Empty, Me.Mix), String)
             If Me.Artist <> String.Empty AndAlso Me.Title = String.Empty AndAlso Me.Mix = String.Empty Then
-                sS = sArtist
+                sFileName = sArtist
             ElseIf Me.Artist = String.Empty AndAlso Me.Title = String.Empty AndAlso Me.Mix = String.Empty Then
                 ' With no artist, title or mix, the recording time is used. "hh" is the 12-hour
                 ' hour with no AM/PM marker.
-                sS = "New Recording - " & Format$(Me.Recorded, "dd MMM yyyy hh mm ss")
+                sFileName = "New Recording - " & Format$(Me.Recorded, "dd MMM yyyy hh mm ss")
             Else
-                sS = sArtist
+                sFileName = sArtist
                 ' The dash goes in only when both artist and title are present, so artist plus mix
                 ' gives "A (M)".
-                Dim bAddDahs As Integer = CInt(IIf(sS = String.Empty OrElse sTitle = String.Empty, 0, 1))
-                sS = sS & CStr(IIf(bAddDahs > 0, " - ", String.Empty))
-                sS = sS & sTitle
-                sS = sS & CStr(IIf(sMix = String.Empty, String.Empty, " (" & sMix & ")"))
+                Dim iAddDash As Integer = CInt(IIf(sFileName = String.Empty OrElse sTitle = String.Empty, 0, 1))
+                sFileName = sFileName & CStr(IIf(iAddDash > 0, " - ", String.Empty))
+                sFileName = sFileName & sTitle
+                sFileName = sFileName & CStr(IIf(sMix = String.Empty, String.Empty, " (" & sMix & ")"))
             End If
 
             ' The track prefix is added only for a numeric track number.
             If Me.TrackNumber <> String.Empty AndAlso IsNumeric(Me.TrackNumber) Then
-                sS = Me.TrackNumber & ". " & sS
+                sFileName = Me.TrackNumber & ". " & sFileName
             End If
 
             ' Illegal characters are stripped after the whole name is built, so the prefix and
             ' separators go through the same filter.
-            Return QUASAVIO.Objects.SharedElements.Methods.StripIllegalFilenameChars(sS)
+            Return QUASAVIO.Objects.SharedElements.Methods.StripIllegalFilenameChars(sFileName)
         End Get
     End Property
 
@@ -181,8 +181,7 @@ Namespace AudioInfo
     Public ReadOnly Property Folder() As String
         Get
             ' FileInfo throws for an empty or Nothing path.
-            Dim f As New IO.FileInfo(Me.m_sPath)
-            Return f.DirectoryName
+            Return New IO.FileInfo(Me.m_sPath).DirectoryName
         End Get
     End Property
 
@@ -384,25 +383,24 @@ Namespace AudioInfo
         If Me.GenreID > 0 Then sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + "--tg " + GetMP3TagOptions_CleanTags(CStr(Me.GenreID))
         sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --tc " + GetMP3TagOptions_CleanTags("www.QUASAVIO.example")
 
-        ' Mode 1 adds a fixed bitrate and mode 3 an average bitrate. Any other mode adds no
-        ' bitrate option.
+        ' CBR adds a fixed bitrate and ABR an average bitrate. Any other mode adds no bitrate
+        ' option.
         Select Case QUASAVIO.Objects.SharedElements.Objects.MySettings.MP3Encoding_Mode
-            Case 1 'CBR
+            Case MySettings.SavedSettings.eMP3EncodingMode.CBR
                 sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " -b " & QUASAVIO.Objects.SharedElements.Objects.MySettings.MP3Encoding_CBR_ABR_Bitrate
-            Case 2 'VBR
-                ' The codes are not in preset order: 1 medium, 2 standard, 3 extreme, 4 insane.
+            Case MySettings.SavedSettings.eMP3EncodingMode.VBR
                 ' Other values add no preset.
                 Select Case QUASAVIO.Objects.SharedElements.Objects.MySettings.MP3Encoding_VBR_Bitrate
-                    Case 2 'Standard
+                    Case MySettings.SavedSettings.eMP3_VBR_Bitrate.Standard
                         sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --preset standard"
-                    Case 1 'Medium
+                    Case MySettings.SavedSettings.eMP3_VBR_Bitrate.Medium
                         sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --preset medium"
-                    Case 3 'Extreme
+                    Case MySettings.SavedSettings.eMP3_VBR_Bitrate.Extreme
                         sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --preset extreme"
-                    Case 4 'Insane
+                    Case MySettings.SavedSettings.eMP3_VBR_Bitrate.Insane
                         sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --preset insane"
                 End Select
-            Case 3 'ABR
+            Case MySettings.SavedSettings.eMP3EncodingMode.ABR
                 sParameters += CType(IIf(sParameters = String.Empty, "", " "), String) + " --abr " & QUASAVIO.Objects.SharedElements.Objects.MySettings.MP3Encoding_CBR_ABR_Bitrate
         End Select
 
@@ -522,8 +520,8 @@ Namespace AudioInfo
     Public Function IsPathDifferentToFilename() As Boolean
         Try
             Dim f As New System.IO.FileInfo(Path)
-            Dim NewName As String = Microsoft.VisualBasic.Left(f.Name, Len(f.Name) - Len(f.Extension))
-            Return (NewName <> Me.SaveAsFilename)
+            Dim CurrentName As String = Microsoft.VisualBasic.Left(f.Name, Len(f.Name) - Len(f.Extension))
+            Return (CurrentName <> Me.SaveAsFilename)
         Catch ex As Exception
             QUASAVIO.Objects.SharedElements.Methods.RaiseQuickError(ex)
         End Try

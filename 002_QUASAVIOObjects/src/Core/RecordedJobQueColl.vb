@@ -45,8 +45,7 @@ Namespace Core
 
         Public Sub AddToQue(ByVal Child As AudioInfo.RecordedItem, ByVal Args As AudioInfo.StopRecordingArgs)
             Try
-                Dim newItem As RecordedJobQueItem = RecordedJobQueItem.GetNewItem(Child, Args)
-                MyBase.List.Add(newItem)
+                MyBase.List.Add(RecordedJobQueItem.GetNewItem(Child, Args))
 
 
             Catch ex As Exception
@@ -102,9 +101,7 @@ Namespace Core
 
         Public Shared Function GetBlankColl() As RecordedJobQueColl
             Try
-                Dim newColl As New RecordedJobQueColl
-
-                Return newColl
+                Return New RecordedJobQueColl
             Catch ex As Exception
                 Methods.RaiseQuickError(ex)
             End Try
@@ -155,10 +152,7 @@ Namespace Core
 
         Public ReadOnly Property IsStarted() As Boolean
             Get
-                Dim iStarted As Integer
-                iStarted = System.Threading.Interlocked.CompareExchange(m_iIsStarted, 0, 0)
-
-                Return IIf(iStarted = 1, True, False)
+                Return IIf(System.Threading.Interlocked.CompareExchange(m_iIsStarted, 0, 0) = 1, True, False)
             End Get
         End Property
 

@@ -73,8 +73,7 @@ Namespace Miscellaneous
             Dim oSW As StreamWriter = Nothing
             Try
                 ' Save the object
-                Dim oFile As New FileInfo(spath)
-                SharedElements.Methods.CreateDirectory(oFile.DirectoryName)
+                SharedElements.Methods.CreateDirectory(New FileInfo(spath).DirectoryName)
                 Dim oXMLSerializer As New XmlSerializer(obj.GetType)
                 ' The existing file is overwritten. If Serialize fails partway, the file is left
                 ' partly written.
@@ -89,14 +88,12 @@ Namespace Miscellaneous
 
             ' Set up the name of the file
             ' And return the whole path name
-            Dim strFileName As String
             Dim strFilePath As String = Application.StartupPath
             If Right(strFilePath, 1) <> "\" Then strFilePath += "\"
             strFilePath += "Settings\"
             ' For a type QUASAVIO.Objects.Foo this gives "...\Settings\QUASAVIO.Objects.Foo.config".
             ' Nested types have a "+" in FullName.
-            strFileName = type.FullName + ".config"
-            Return strFilePath + strFileName
+            Return strFilePath + type.FullName + ".config"
         End Function
 
         ''' <summary>
@@ -106,8 +103,7 @@ Namespace Miscellaneous
             ' Deletes the saved XML file of the given class type
 
             ' Get the file path and name
-            Dim strFilePath As String = GetSavePath(type)
-            Dim oFile As New FileInfo(strFilePath)
+            Dim oFile As New FileInfo(GetSavePath(type))
             If oFile.Exists Then
                 Try
                     oFile.Delete()

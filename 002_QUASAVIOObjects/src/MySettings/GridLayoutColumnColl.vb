@@ -54,8 +54,7 @@ Namespace MySettings
         ''' DirectCast throws if LoadClass returns an object of any other type.
         ''' </summary>
         Public Shared Function LoadFromPath(ByVal Path As String) As GridLayoutColumnColl
-            Dim newColl As GridLayoutColumnColl = DirectCast(QUASAVIO.Objects.Miscellaneous.XMLToClassConfig.LoadClass(GetType(GridLayoutColumnColl), Path), GridLayoutColumnColl)
-            Return newColl
+            Return DirectCast(QUASAVIO.Objects.Miscellaneous.XMLToClassConfig.LoadClass(GetType(GridLayoutColumnColl), Path), GridLayoutColumnColl)
         End Function
         ''' <summary>
         ''' Only the columns of band 0 are saved, so child band layouts are not kept. Each column's

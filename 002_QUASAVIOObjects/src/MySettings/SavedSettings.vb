@@ -332,7 +332,7 @@ End Class
     Private m_iSelectedPlaybackDeviceID As Integer = 0
     Private m_iLastGainPerc_Linear As Integer = 0
 
-    Private m_eDefaultGenreID As Integer = 3
+    Private m_eDefaultGenreID As Integer = AudioInfo.ApplyMP3Tagging.Genres.Dance
     ''' <summary>
     ''' Nothing is created here, so this stays Nothing until assigned.
     ''' </summary>
@@ -353,11 +353,11 @@ End Class
     Private m_iFadeOutCurveType As Integer = 1
 
     ''' <summary>
-    ''' 2 is eFadeInOutLengthType.Seconds, so fades start out measured in seconds (5 each) rather
-    ''' than as the 10 and 20 percent values below.
+    ''' Fades start out measured in seconds (5 each) rather than as the 10 and 20 percent values
+    ''' below.
     ''' </summary>
-    Private m_iFadeInLengthType As Integer = 2
-    Private m_iFadeOutLengthType As Integer = 2
+    Private m_iFadeInLengthType As Integer = eFadeInOutLengthType.Seconds
+    Private m_iFadeOutLengthType As Integer = eFadeInOutLengthType.Seconds
 
     Private m_iFadeInPerc As Integer = 10
     Private m_iFadeOutPerc As Integer = 20

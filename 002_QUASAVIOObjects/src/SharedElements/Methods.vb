@@ -73,8 +73,8 @@ Public Class Methods
         Dim sNextChar As String
         Dim nCapitalize As Boolean
         Dim nCapitalizeNext As Boolean
-        Dim nBar2 As Boolean
-        Dim nNoSpaceBefore As Boolean
+        Dim nNextIsLetterDigitOrSpace As Boolean
+        Dim nSpaceBeforeNext As Boolean
         For nIndex As Integer = 1 To s.Length
             sNextChar = Mid(s, nIndex, 1)
             ' Underscores become spaces. The Trim at the end drops any leading or trailing ones.
@@ -87,22 +87,22 @@ Public Class Methods
             End If
             If nIndex + 1 <= Len(s) Then
                 Dim sTempNextChar As String = Mid(s, nIndex + 1, 1)
-                nBar2 = ((Asc(UCase(sTempNextChar)) >= 65) And (Asc(UCase(sTempNextChar)) <= 90)) Or IsNumeric(sTempNextChar) Or Asc(sTempNextChar) = 32
-                If nBar2 Then
-                    nNoSpaceBefore = (sTempNextChar = UCase(sTempNextChar) And Not IsNumeric(sTempNextChar))
+                nNextIsLetterDigitOrSpace = ((Asc(UCase(sTempNextChar)) >= 65) And (Asc(UCase(sTempNextChar)) <= 90)) Or IsNumeric(sTempNextChar) Or Asc(sTempNextChar) = 32
+                If nNextIsLetterDigitOrSpace Then
+                    nSpaceBeforeNext = (sTempNextChar = UCase(sTempNextChar) And Not IsNumeric(sTempNextChar))
                 Else
-                    nNoSpaceBefore = False
+                    nSpaceBeforeNext = False
                 End If
             Else
-                nBar2 = True
-                nNoSpaceBefore = False
+                nNextIsLetterDigitOrSpace = True
+                nSpaceBeforeNext = False
             End If
             ' A space is put in front of a non-digit that follows a digit, so digits stay apart
             ' from the word after them.
             If Not IsNumeric(sNextChar) AndAlso IsNumeric(sLastChar) Then
                 sNextChar = " " & sNextChar
             End If
-            sRet += sNextChar & IIf(nNoSpaceBefore, Chr(32), String.Empty)
+            sRet += sNextChar & IIf(nSpaceBeforeNext, Chr(32), String.Empty)
             sLastChar = sNextChar
         Next
         sRet = Replace(sRet, " And ", " & ")
@@ -392,8 +392,7 @@ Public Class Methods
 
     Public Shared Sub ClearLogFile()
         Try
-            Dim sLogPath As String = GetLogToFilePath
-            Dim oFileInfo As New FileInfo(sLogPath)
+            Dim oFileInfo As New FileInfo(GetLogToFilePath)
             If oFileInfo.Exists Then
                 ' The log is deleted only once it was created more than 12 hours ago. The next
                 ' LogToFile call creates it again.

@@ -274,7 +274,7 @@ Namespace Skinning
             Dim xs As New System.Xml.Serialization.XmlSerializer(type)
             Using SR As System.IO.StreamReader = New System.IO.StreamReader(fi.FullName)
                 Try
-                    obj = DirectCast(xs.Deserialize(SR), Object)
+                    obj = xs.Deserialize(SR)
                 Finally
                     If Not SR Is Nothing Then
                         SR.Close()

@@ -21,17 +21,17 @@ Namespace Skinning
                 ' Every image file name in the skin is resolved against the Images subfolder.
                 sImagesDir += IIf(Right(sImagesDir, 1) <> "\", "\", String.Empty)
 
-                Dim di As FileInfo
-                di = New FileInfo(DirectoryPath + "Skin.xml")
+                Dim oFileInfo As FileInfo
+                oFileInfo = New FileInfo(DirectoryPath + "Skin.xml")
                 ' A missing Skin.xml fails before any control is touched.
-                If Not di.Exists Then
+                If Not oFileInfo.Exists Then
                     Throw New Exception("Skin.xml in directory '" + DirectoryPath + "' does not exist")
                 End If
 
                 'Load up the specified skin info
-                Dim objSkinSettings As SkinInfo = SkinInfo.LoadFromDisk(di.FullName)
+                Dim objSkinSettings As SkinInfo = SkinInfo.LoadFromDisk(oFileInfo.FullName)
                 ' SkinPath holds the full path of Skin.xml itself, not the folder.
-                objSkinSettings.SkinPath = di.FullName
+                objSkinSettings.SkinPath = oFileInfo.FullName
 
                 'Now that we have a directory and a valid skin to apply to the form, run through the elements to skin and do so
                 Dim oControl As System.Windows.Forms.Control = Nothing
@@ -154,35 +154,35 @@ Namespace Skinning
                             Dim sImgBtnSelected As String = String.Empty
                             ' If the main image is missing, all of this element's state images are
                             ' ignored as well.
-                            di = New FileInfo(sImagesDir & oElement.Image)
+                            oFileInfo = New FileInfo(sImagesDir & oElement.Image)
 
                             'Now look for a over image
-                            If di.Exists Then
-                                sImgPath = di.FullName
+                            If oFileInfo.Exists Then
+                                sImgPath = oFileInfo.FullName
 
                                 'Create the default image
                                 If oElement.ImageOver <> String.Empty Then
-                                    di = New FileInfo(sImagesDir & oElement.ImageOver)
-                                    If di.Exists Then
-                                        sImgOverPath = di.FullName
+                                    oFileInfo = New FileInfo(sImagesDir & oElement.ImageOver)
+                                    If oFileInfo.Exists Then
+                                        sImgOverPath = oFileInfo.FullName
                                     End If
                                 End If
                                 If oElement.ImageDisabled <> String.Empty Then
-                                    di = New FileInfo(sImagesDir & oElement.ImageDisabled)
-                                    If di.Exists Then
-                                        sImgDisabledPath = di.FullName
+                                    oFileInfo = New FileInfo(sImagesDir & oElement.ImageDisabled)
+                                    If oFileInfo.Exists Then
+                                        sImgDisabledPath = oFileInfo.FullName
                                     End If
                                 End If
                                 If oElement.ImageMouseDown <> String.Empty Then
-                                    di = New FileInfo(sImagesDir & oElement.ImageMouseDown)
-                                    If di.Exists Then
-                                        sImgMouseDownPath = di.FullName
+                                    oFileInfo = New FileInfo(sImagesDir & oElement.ImageMouseDown)
+                                    If oFileInfo.Exists Then
+                                        sImgMouseDownPath = oFileInfo.FullName
                                     End If
                                 End If
                                 If oElement.ImageButtonSelected <> String.Empty Then
-                                    di = New FileInfo(sImagesDir & oElement.ImageButtonSelected)
-                                    If di.Exists Then
-                                        sImgBtnSelected = di.FullName
+                                    oFileInfo = New FileInfo(sImagesDir & oElement.ImageButtonSelected)
+                                    If oFileInfo.Exists Then
+                                        sImgBtnSelected = oFileInfo.FullName
                                     End If
                                 End If
                                 'Now that we have the images we can start changing this control

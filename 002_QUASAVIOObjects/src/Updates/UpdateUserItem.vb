@@ -39,8 +39,7 @@ Namespace Updates
 #Region " Public Shared Constructor "
 
         Public Shared Function GetBlankColl() As UpdateUserColl
-            Dim objChild As New UpdateUserColl
-            Return objChild
+            Return New UpdateUserColl
         End Function
 
 #End Region

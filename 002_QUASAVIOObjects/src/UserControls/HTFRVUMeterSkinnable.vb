@@ -2,7 +2,6 @@ Option Explicit On
 
 Imports QUASAVIO.Objects.SharedElements
 Imports QUASAVIO.Objects.SharedElements.Methods
-Imports QUASAVIO.Objects.SharedElements.enums
 Imports QUASAVIO.Objects.SharedElements.Objects
 
 Imports QUASAVIO.Objects.Skinning
@@ -111,8 +110,7 @@ Partial Public Class HTFRVUMeterSkinnable
         End Function
 
         Public Shared Function GetBlankColl() As HTFVUDecibelColl
-            Dim oHTFDeviceItem As New HTFVUDecibelColl
-            Return oHTFDeviceItem
+            Return New HTFVUDecibelColl
         End Function
 
 
@@ -340,16 +338,16 @@ Partial Public Class HTFRVUMeterSkinnable
     ''' </summary>
     Friend Sub SubmitSkin(ByVal Skin As SkinInfo)
 
-        Dim iImgPath As String = IO.Path.GetDirectoryName(Skin.SkinPath)
+        Dim sImgPath As String = IO.Path.GetDirectoryName(Skin.SkinPath)
         ' Turns the skin file's folder into "<folder>\Images\", adding a backslash only when it is
         ' missing.
-        iImgPath += (IIf(Strings.Right(iImgPath, 1) = "\", "", "\"))
-        iImgPath += "Images"
-        iImgPath += (IIf(Strings.Right(iImgPath, 1) = "\", "", "\"))
+        sImgPath += (IIf(Strings.Right(sImgPath, 1) = "\", "", "\"))
+        sImgPath += "Images"
+        sImgPath += (IIf(Strings.Right(sImgPath, 1) = "\", "", "\"))
 
         ' -255 means no level is flagged as clip. When several entries are flagged, the last one
         ' wins.
-        Dim ConfigedLevel As Integer = -255
+        Dim iClipLevel As Integer = -255
         Dim DecibelItems() As HTFRVUDecibelItem = Nothing
         Dim sLevel As String
         Dim sLevels() As String = Split(Skin.VUMeterLevels, ",")
@@ -363,7 +361,7 @@ Partial Public Class HTFRVUMeterSkinnable
 
                 If (sParts.Length >= 3) AndAlso (IsNumeric(sParts(2))) AndAlso (IsNumeric(sLevel)) Then
                     If CDbl(sParts(2)) = 1 Then
-                        ConfigedLevel = CInt(sLevel)
+                        iClipLevel = CInt(sLevel)
                     End If
                 End If
 
@@ -405,49 +403,49 @@ Partial Public Class HTFRVUMeterSkinnable
 
         For Each decibelItem As HTFRVUDecibelItem In Me.m_oDecibelLevels
             ' Duplicate levels all receive the clip flag.
-            If decibelItem.Level = ConfigedLevel Then decibelItem.IsClipLevel = True
+            If decibelItem.Level = iClipLevel Then decibelItem.IsClipLevel = True
         Next
 
-        Dim iImgFile As IO.FileInfo
+        Dim oImgFile As IO.FileInfo
 
-        iImgFile = New IO.FileInfo(iImgPath & Skin.VUMeterImageName)
+        oImgFile = New IO.FileInfo(sImgPath & Skin.VUMeterImageName)
         ' A missing image stops the skin load here, before m_bIsVUMeterInitialised is set, so
         ' SetValue keeps ignoring input.
-        If Not iImgFile.Exists Then Throw New Exception("The VU Meter Skin could not be found")
-        Me.m_oVUMeterImage = New Bitmap(iImgFile.FullName)
+        If Not oImgFile.Exists Then Throw New Exception("The VU Meter Skin could not be found")
+        Me.m_oVUMeterImage = New Bitmap(oImgFile.FullName)
 
-        iImgFile = New IO.FileInfo(iImgPath & Skin.VUMeterOffImageName)
-        If Not iImgFile.Exists Then Throw New Exception("The VU Meter Skin (Off) could not be found")
-        Me.m_oVUMeterImageOff = New Bitmap(iImgFile.FullName)
+        oImgFile = New IO.FileInfo(sImgPath & Skin.VUMeterOffImageName)
+        If Not oImgFile.Exists Then Throw New Exception("The VU Meter Skin (Off) could not be found")
+        Me.m_oVUMeterImageOff = New Bitmap(oImgFile.FullName)
 
 
         If Me.m_eSilenceDetectionDirection = eSilenceDetectionDirection.SilenceAtStart Then
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgStart)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin could not be found")
-            Me.m_oSilenceDetectionImg = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgStart)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin could not be found")
+            Me.m_oSilenceDetectionImg = New Bitmap(oImgFile.FullName)
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgStartOver)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Over) could not be found")
-            Me.m_oSilenceDetectionImgOver = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgStartOver)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Over) could not be found")
+            Me.m_oSilenceDetectionImgOver = New Bitmap(oImgFile.FullName)
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgStartFlash)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Flash) could not be found")
-            Me.m_oSilenceDetectionImgFlash = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgStartFlash)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Flash) could not be found")
+            Me.m_oSilenceDetectionImgFlash = New Bitmap(oImgFile.FullName)
 
         Else
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgEnd)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin could not be found")
-            Me.m_oSilenceDetectionImg = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgEnd)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin could not be found")
+            Me.m_oSilenceDetectionImg = New Bitmap(oImgFile.FullName)
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgEndOver)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Over) could not be found")
-            Me.m_oSilenceDetectionImgOver = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgEndOver)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Over) could not be found")
+            Me.m_oSilenceDetectionImgOver = New Bitmap(oImgFile.FullName)
 
-            iImgFile = New IO.FileInfo(iImgPath & Skin.SilenceDetectionImgEndFlash)
-            If Not iImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Flash) could not be found")
-            Me.m_oSilenceDetectionImgFlash = New Bitmap(iImgFile.FullName)
+            oImgFile = New IO.FileInfo(sImgPath & Skin.SilenceDetectionImgEndFlash)
+            If Not oImgFile.Exists Then Throw New Exception("The Silence Detection Skin (Flash) could not be found")
+            Me.m_oSilenceDetectionImgFlash = New Bitmap(oImgFile.FullName)
 
         End If
 

@@ -176,9 +176,9 @@ Public Class RecordItemInfo
             If e.KeyCode = Keys.Enter Then
                 ' Enter acts like Tab within the parent panel, moving forward over tab stops and
                 ' wrapping to the first.
-                Dim oPantext As Control = CType(sender, Control).Parent
-                If oPantext IsNot Nothing Then
-                    oPantext.SelectNextControl(CType(sender, Control), True, True, True, True)
+                Dim oParent As Control = CType(sender, Control).Parent
+                If oParent IsNot Nothing Then
+                    oParent.SelectNextControl(CType(sender, Control), True, True, True, True)
                 End If
             End If
         Catch ex As Exception
