@@ -1,23 +1,16 @@
 Imports System.IO
 Imports System.Math
-Imports ATL
 Imports QUASAVIO.Objects.SharedElements.Objects
 Imports QUASAVIO.Objects.SharedElements.Methods
 Imports QUASAVIO.Objects.UserControls
 Imports Microsoft.VisualBasic.FileIO.FileSystem
-Imports Coleman
 Imports System.Threading
-Imports QUASAVIO.Objects.AudioDjStudio
 Imports QUASAVIO.Objects.AudioInfo
-Imports QUASAVIO.Classes
 Imports QUASAVIO.Objects.Core
 Imports QUASAVIO.Objects.My.Resources
-Imports QUASAVIO.Classes.Forms
-Imports QUASAVIO.Classes.Forms.FullVS
 Imports Infragistics.Win.UltraWinGrid
 Imports QUASAVIO.Objects.Updates
 Imports Infragistics.Win.UltraWinEditors
-Imports QUASAVIO.Objects.Playlists
 Imports System.Net.NetworkInformation
 
 Partial Public Class FrmMain

@@ -6,7 +6,6 @@ Imports QUASAVIO.Objects
 Imports QUASAVIO.Objects.Core
 Imports System.Threading
 Imports QUASAVIO.Objects.AudioInfo
-Imports Infragistics.Shared
 
 
 #End Region

@@ -1,12 +1,6 @@
 Imports System.IO
-Imports AudioSoundRecorder.AudioRecordingControl
-Imports AudioSoundEditor.AudioEditorControl
 Imports AudioDjStudio
-Imports QUASAVIO.Enumerations
-Imports QUASAVIO.Modules
 Imports QUASAVIO.Objects
-Imports QUASAVIO.Objects.FileTypes
-Imports QUASAVIO.Objects.IO.Enums
 Imports QUASAVIO.Objects.SharedElements
 Imports QUASAVIO.Objects.UserControls
 Imports QUASAVIO.Objects.UserControls.Msgbox

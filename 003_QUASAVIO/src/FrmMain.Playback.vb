@@ -2,12 +2,10 @@
 Imports System.Math
 Imports System.Drawing.SystemIcons
 Imports QUASAVIO.Objects
-Imports QUASAVIO.Objects.AudioSoundHandlers
 Imports System.ComponentModel.TypeConverter
 imports System.Resources
 imports Microsoft.Win32.Registry
 Imports QUASAVIO.Objects.AudioInfo
-Imports QUASAVIO.Objects.MP3Tags
 Imports QUASAVIO.Objects.SharedElements.Objects
 Imports AudioDjStudio
 

@@ -2,16 +2,11 @@ Imports AudioSoundEditor
 Imports Infragistics.Win.UltraWinGrid
 
 
-Imports AudioSoundEditor.AudioSoundEditor.CSBassClassV3
-Imports QUASAVIO.Objects.Functions_Time
 
-Imports QUASAVIO.Objects.UserControls.QUASAVIOProgressBar
 Imports QUASAVIO.Objects.UserControls
 
-Imports QUASAVIO.Objects.Enumerations.Playlist
 Imports QUASAVIO.Objects.UserControls.QUASAVIOPictureOver
 
-Imports QUASAVIO.Objects.Enumerations
 Imports System.Math
 
 Partial Public Class FrmMain

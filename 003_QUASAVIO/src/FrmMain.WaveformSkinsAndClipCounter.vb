@@ -2,16 +2,13 @@ Imports System.Threading
 Imports System.IO
 Imports System.Security.Cryptography
 
-Imports Audio
 
 Imports QUASAVIO.Objects.Core
 Imports QUASAVIO.Objects.Updates
-Imports QUASAVIO.Objects.CartWall
 Imports QUASAVIO.Objects.Skinning
 Imports QUASAVIO.Objects.SharedElements.Methods
 Imports QUASAVIO.Objects.SharedElements.Objects
 Imports QUASAVIO.Objects.AudioInfo
-Imports QUASAVIO.Objects.AudioLibrary
 
 Partial Public Class FrmMain
     Inherits Form

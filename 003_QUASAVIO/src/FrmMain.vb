@@ -1,18 +1,12 @@
 Imports QUASAVIO.Objects
 Imports QUASAVIO.Objects.UserControls
-Imports Infragistics.Win.UIElementDrawParams
-Imports Infragistics.Win.UIElementDrawFilters
-Imports Infragistics.Win.UltraWinGrid.UltraGridState
 Imports Infragistics.Win.UltraWinGrid
 Imports Infragistics.Win.UltraWinEditors
 Imports Infragistics.Win
 Imports System.Timers
 Imports System.Math
 Imports QUASAVIO.Objects.AudioInfo
-Imports QUASAVIO.Enums.VBClass
 Imports QUASAVIO.Objects.Core
-Imports QUASAVIO.Enums
-Imports SoundNetProSDK
 Imports AudioSoundRecorder
 
 ''' <summary>

@@ -1,8 +1,6 @@
 #Region " Importing What is needed "
 
 Imports QUASAVIO.Objects.MySettings
-Imports QUASAVIO.Objects.Settings_RecordingEngines
-Imports QUASAVIO.Objects.Enumerations
 
 #End Region
 
