@@ -242,7 +242,7 @@ Partial Public Class FrmMain
                     ' The end range runs to the duration plus 1000, so it reaches past the last
                     ' sample. This trim runs before the start trim because deleting from 0 shifts
                     ' every later position.
-                    If AuSoundEditor_Recording.DeleteRange(CInt(m_iSilenceDetectionDurationEnding), AuSoundEditor_Recording.GetSoundDuration() + m_cMaxGainAllowed) Then
+                    If AuSoundEditor_Recording.DeleteRange(CInt(m_iSilenceDetectionDurationEnding), AuSoundEditor_Recording.GetSoundDuration() + 1000) Then
                         Throw New Exception("An error has occured when trying Delete Silence (" & CInt(m_iSilenceDetectionDurationEnding) & ") (ConvertWAVIntoOutputTypes_Threaded / DeleteRange) - " & GetLastAUEditorError(Nothing))
                     End If
 
@@ -388,7 +388,7 @@ Partial Public Class FrmMain
                 Throw New Exception("An error has occured while blocking (BlockforAsyncEventStatus) - " & AsyncEventStatus(type).LastError)
             End If
 
-            Thread.Sleep(m_cMaxGainAllowed)
+            Thread.Sleep(1000)
 
         Loop
 
@@ -529,7 +529,7 @@ Partial Public Class FrmMain
 
                         Coll.Add(Item)
                     Else
-                        LastCreatedChildOutput = CType(CType(Item, BusinessBase).Clone(), Objects.AudioInfo.RecordedItem)
+                        LastCreatedChildOutput = CType(Item.Clone(), Objects.AudioInfo.RecordedItem)
 
                         With LastCreatedChildOutput
                             .FileSize = FormatBytesToString(fInfo.Length)

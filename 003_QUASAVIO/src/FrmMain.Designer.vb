@@ -8,7 +8,7 @@ Partial Class FrmMain
         Me.components = New System.ComponentModel.Container
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmMain))
         Dim Appearance43 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
-        Dim Tab_AlbumList1 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
+        Dim Tab_History As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
         Dim Tab_RecordingDetails As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
         Dim UltraTab2 As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
         Dim Tab_SoundLevels As Infragistics.Win.UltraWinTabControl.UltraTab = New Infragistics.Win.UltraWinTabControl.UltraTab
@@ -618,9 +618,9 @@ Partial Class FrmMain
         Me.TabControl_Main.SharedControlsPage = Me.UltraTabSharedControlsPage1
         Me.TabControl_Main.Size = New System.Drawing.Size(664, 431)
         Me.TabControl_Main.TabIndex = 6
-        Tab_AlbumList1.AllowClosing = Infragistics.Win.DefaultableBoolean.[False]
-        Tab_AlbumList1.TabPage = Me.Tab_RecentlyRecorded
-        Tab_AlbumList1.Text = "History"
+        Tab_History.AllowClosing = Infragistics.Win.DefaultableBoolean.[False]
+        Tab_History.TabPage = Me.Tab_RecentlyRecorded
+        Tab_History.Text = "History"
         Tab_RecordingDetails.AllowClosing = Infragistics.Win.DefaultableBoolean.[False]
         Tab_RecordingDetails.TabPage = Me.Tab_RecordingDetails
         Tab_RecordingDetails.Text = "Recording"
@@ -632,7 +632,7 @@ Partial Class FrmMain
         Tab_SoundLevels.TabPage = Me.Tab_SoundLevels
         Tab_SoundLevels.Text = "Sound Levels"
         Tab_SoundLevels.Visible = False
-        Me.TabControl_Main.Tabs.AddRange(New Infragistics.Win.UltraWinTabControl.UltraTab() {Tab_AlbumList1, Tab_RecordingDetails, UltraTab2, Tab_SoundLevels})
+        Me.TabControl_Main.Tabs.AddRange(New Infragistics.Win.UltraWinTabControl.UltraTab() {Tab_History, Tab_RecordingDetails, UltraTab2, Tab_SoundLevels})
         '
         'UltraTabSharedControlsPage1
         '

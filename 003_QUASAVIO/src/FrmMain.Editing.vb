@@ -390,7 +390,7 @@ Partial Public Class FrmMain 'FrmMain - Editing
             ' The status is marked started before LoadSound so that BlockforAsyncEventStatus has a
             ' pending load to wait on.
             AsyncEventStatus(AsyncEditorEventItem.eEventType.ePlaybackLoading).Started()
-            If AuDjStudio.LoadSound(0, oItem.Path) <> 0 Then
+            If AuDjStudio.LoadSound(0, oItem.Path) <> AudioDjStudio.enumErrorCodes.ERR_NOERROR Then
                 Throw New Exception("BeginInitPlayback_Threaded Failed (AuDjStudio.LoadSound) - " & GetLastAUDjStudioError())
             End If
             BlockforAsyncEventStatus(AsyncEditorEventItem.eEventType.ePlaybackLoading)
@@ -404,7 +404,7 @@ Partial Public Class FrmMain 'FrmMain - Editing
             ' The callback is invoked from Finally so the UI is restored after both success and
             ' failure. Invoke moves it onto the UI thread, and it is skipped once the target has
             ' been disposed.
-            Dim onCallback As New del_WaveForm_SaveAs_Threaded(AddressOf WaveForm_SaveAs_Callback)
+            Dim onCallback As New del_WaveForm_SaveAs_Callback(AddressOf WaveForm_SaveAs_Callback)
             If onCallback.Target.isdisposed = False Then
                 MDIForm.Invoke(onCallback, Success, oItem)
             End If
@@ -432,7 +432,7 @@ Partial Public Class FrmMain 'FrmMain - Editing
 
 #Region "Draw"
     Private Sub Cmd_Editing_WaveFormFade_Start_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Cmd_Editing_WaveFormFade_Start.Paint
-        DrawBazierCurveButton(e.Graphics, sender, False, Cmd_Editing_WaveFormFade_Start.Enabled, "-1")
+        DrawBezierCurveButton(e.Graphics, sender, False, Cmd_Editing_WaveFormFade_Start.Enabled, "-1")
     End Sub
 
     Private Sub Cmd_Editing_WaveFormFade_BeforeTooltipIsShown(ByVal sender As Object, ByRef Text As String) Handles Cmd_Editing_WaveFormFade_Start.BeforeTooltipIsShown, Cmd_Editing_WaveFormFade_End.BeforeTooltipIsShown
@@ -451,7 +451,7 @@ Partial Public Class FrmMain 'FrmMain - Editing
     End Sub
 
     Private Sub Cmd_Editing_WaveFormFade_End_Paint(ByVal sender As Object, ByVal e As System.Windows.Forms.PaintEventArgs) Handles Cmd_Editing_WaveFormFade_End.Paint
-        DrawBazierCurveButton(e.Graphics, sender, True, Cmd_Editing_WaveFormFade_End.Enabled, "-1")
+        DrawBezierCurveButton(e.Graphics, sender, True, Cmd_Editing_WaveFormFade_End.Enabled, "-1")
     End Sub
 
 #End Region
@@ -513,8 +513,8 @@ Partial Public Class FrmMain 'FrmMain - Editing
             ' Two phases share this bar: normalizing fills 0-100 and the waveform analysis that
             ' follows fills 100-200.
             Prog_WaveFormAnalysis.Maximum = 200
-            Dim tD As System.Threading.Thread = New System.Threading.Thread(AddressOf Waveform_Normalize_Threaded)
-            With tD
+            Dim oThread As System.Threading.Thread = New System.Threading.Thread(AddressOf Waveform_Normalize_Threaded)
+            With oThread
                 .IsBackground = True
                 .Name = "Waveform_Normalize_Threaded"
                 .Priority = ThreadPriority.BelowNormal

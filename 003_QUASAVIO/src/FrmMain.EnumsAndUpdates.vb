@@ -54,7 +54,7 @@ Partial Public Class FrmMain
     Private Delegate Sub del_BeginInitPlayback_Callback(ByVal success As Boolean)
     Private Delegate Sub del_LoadWaveform_Callback(ByVal success As Boolean)
     Private Delegate Sub del_TestVolumeControl_Completed(ByVal DeviceID As Integer, ByVal ChannelID As Integer, ByVal Failures As Integer, ByVal OriginalVolume As Integer)
-    Private Delegate Sub del_WaveForm_SaveAs_Threaded(ByVal success As Boolean, ByVal Child As RecordedItem)
+    Private Delegate Sub del_WaveForm_SaveAs_Callback(ByVal success As Boolean, ByVal Child As RecordedItem)
     Private Delegate Sub del_Waveform_Normalize_Callback(ByVal success As Boolean)
 
 #Region "Updates Initialisation"
@@ -404,8 +404,8 @@ Partial Public Class FrmMain
         cPath &= IIf(Strings.Right(cPath, 1) = "\", "", "\")
         cPath &= "QUASAVIO.jpg"
 
-        Dim [oF] As New FileInfo(cPath)
-        If [oF].Exists Then
+        Dim oBannerFile As New FileInfo(cPath)
+        If oBannerFile.Exists Then
             ' Read through a stream, since GDI+ under Mono does not map the path's backslashes
             Pic_Advert.Image = New Bitmap(New MemoryStream(File.ReadAllBytes(cPath)))
         End If

@@ -34,7 +34,7 @@ Partial Public Class FrmMain
                 ' The fade must fit after the leading silence. For example, FadeInSeconds 3 with
                 ' AddSilenceMs 500 needs a duration of at least 3500, or nothing is added and
                 ' False is returned.
-                If .GetSoundDuration() < (iFadeInVal * m_cMaxGainAllowed) + AddSilenceMs Then
+                If .GetSoundDuration() < (iFadeInVal * 1000) + AddSilenceMs Then
                     LogToFile("   Fade In Ignored - Song is too short")
                 Else
                     ' The scales are set before any point is added, so every point below is read
@@ -52,7 +52,7 @@ Partial Public Class FrmMain
                     If .Effects.VolumeAutomationPointAddNew(AddSilenceMs, iMin, eFadeInCurveType, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeIn / FadeInSecs / VolumeAutomationPointAddNew / 1) - " & GetLastAUEditorError(Editor))
                     End If
-                    If .Effects.VolumeAutomationPointAddNew((iFadeInVal * m_cMaxGainAllowed) + AddSilenceMs, 100, enumVolumeCurves.NONE, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
+                    If .Effects.VolumeAutomationPointAddNew((iFadeInVal * 1000) + AddSilenceMs, 100, enumVolumeCurves.NONE, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeIn / FadeInSecs / VolumeAutomationPointAddNew / " & iFadeInVal & ") - " & GetLastAUEditorError(Editor))
                     End If
                     LogToFile("   FadeIn Seconds Finished")
@@ -74,26 +74,26 @@ Partial Public Class FrmMain
         LogToFile("")
         LogToFile("ConvertWAV_ApplyFadeOut Started")
         Dim iMin As Single = 0
-        Dim iFadeInVal As Integer
+        Dim iFadeOutVal As Integer
         With Editor
             LogToFile("   FadeOut Seconds selected")
-            iFadeInVal = SharedElements.Objects.MySettings.FadeOutSeconds
-            If iFadeInVal > 0 Then
-                LogToFile("   FadeOutVal = " & iFadeInVal)
+            iFadeOutVal = SharedElements.Objects.MySettings.FadeOutSeconds
+            If iFadeOutVal > 0 Then
+                LogToFile("   FadeOutVal = " & iFadeOutVal)
                 ' Only the fade length is checked here, and AddSilenceMs is not added. A duration
                 ' of exactly FadeOutSeconds * 1000 still passes and gives a start position of 0.
-                If .GetSoundDuration() < (iFadeInVal * m_cMaxGainAllowed) Then
+                If .GetSoundDuration() < (iFadeOutVal * 1000) Then
                     LogToFile("   Fade Out Ignored - Song is too short")
                 Else
-                    ' The fade-out start position reuses iFadeInVal. For example, a 60000 duration
+                    ' The fade-out start position reuses iFadeOutVal. For example, a 60000 duration
                     ' with FadeOutSeconds 5 gives a start of 55000.
-                    iFadeInVal = .GetSoundDuration - (iFadeInVal * m_cMaxGainAllowed)
+                    iFadeOutVal = .GetSoundDuration - (iFadeOutVal * 1000)
                     If .Effects.VolumeAutomationSetScales(enumVolumeAutomationPosUnits.Secs, enumVolumeScales.Perc) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeOut / VolumeAutomationSetScales - Secs)")
                     End If
                     ' The fade-out curve type is attached to the point where the level is still
                     ' 100%, so the curve shapes the drop that follows it.
-                    If .Effects.VolumeAutomationPointAddNew(iFadeInVal, 100, eFadeOutCurveType, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
+                    If .Effects.VolumeAutomationPointAddNew(iFadeOutVal, 100, eFadeOutCurveType, FadeScaleDesignerID) <> enumErrorCodes.ERROR_NONE Then
                         Throw New Exception("An error has occured when trying fade the recording (ConvertWAV_ApplyFadeOut / FadeOut / VolumeAutomationPointAddNew / " & SharedElements.Objects.MySettings.FadeOutPerc & ") - " & GetLastAUEditorError(Editor))
                     End If
                     ' From AddSilenceMs before the end, the level is 0. The last point holds 0 to
@@ -108,7 +108,7 @@ Partial Public Class FrmMain
                     Return True
                 End If
             Else
-                LogToFile("   iFadeInVal is not a valid (" & iFadeInVal & ") Ending Fade")
+                LogToFile("   iFadeOutVal is not a valid (" & iFadeOutVal & ") Ending Fade")
             End If
         End With
         LogToFile("ConvertWAV_ApplyFadeOut Finished")
@@ -248,8 +248,7 @@ Partial Public Class FrmMain
                 ' Failures on a single row are swallowed so that one bad row does not stop the
                 ' scan of the rest.
                 Try
-                    Dim iRow As Infragistics.Win.UltraWinGrid.UltraGridRow = Grid_RecentlyRecorded.Rows.Item(Grid_Index)
-                    RecentlyRecorded_CheckForDeletedOnDisk(iRow)
+                    RecentlyRecorded_CheckForDeletedOnDisk(Grid_RecentlyRecorded.Rows.Item(Grid_Index))
                 Catch
                 End Try
             Next

@@ -264,8 +264,7 @@ Partial Public Class FrmMain
             ' Setting m_bHardwareGain_IgnoreValChanging lets code move the slider without writing
             ' the value to the input device.
             If Not m_bHardwareGain_IgnoreValChanging Then
-                Dim iValue As Integer = Track_HardwareGain.Value
-                AURecorder.SetInputDeviceChannelVolume(SelectedDeviceID, SelectedChannelID, iValue)
+                AURecorder.SetInputDeviceChannelVolume(SelectedDeviceID, SelectedChannelID, Track_HardwareGain.Value)
                 PresetGain_MatchVolume()
             End If
         Catch ex As Exception
@@ -349,22 +348,22 @@ Partial Public Class FrmMain
         Try
             Dim colOD As New Collection
             If SharedElements.Objects.MySettings.OutputTypesColl.Count > 0 Then
-                For Each oRow As MySettings.OutputTypesItem In SharedElements.Objects.MySettings.OutputTypesColl
-                    If oRow.IsActive Then
-                        Dim oDI As New DirectoryInfo(oRow.FolderPath)
+                For Each oOutput As MySettings.OutputTypesItem In SharedElements.Objects.MySettings.OutputTypesColl
+                    If oOutput.IsActive Then
+                        Dim oDI As New DirectoryInfo(oOutput.FolderPath)
                         If oDI.Exists Then
                             'Is it already added?
-                            Dim bAdd As Boolean = False
+                            Dim bAlreadyAdded As Boolean = False
                             For Each sPath As String In colOD
                                 ' Folders are compared trimmed and case-insensitively, so several
                                 ' active output types that share a folder open it only once.
                                 If UCase(Trim(sPath)) = UCase(oDI.FullName) Then
-                                    bAdd = True
+                                    bAlreadyAdded = True
                                     Exit For
                                 End If
                             Next
 
-                            If Not bAdd Then colOD.Add(oDI.FullName)
+                            If Not bAlreadyAdded Then colOD.Add(oDI.FullName)
                         End If
                     End If
                 Next
@@ -390,7 +389,7 @@ Partial Public Class FrmMain
         If Me.VUMeterOutputType = eVUMeterOutputType.Playback AndAlso e.nPlayerIndex = 0 Then
             ' At most one update per 75 ms is passed on. A zero timestamp means nothing has been
             ' forwarded yet, so the first event always goes through.
-            If Me.Visible AndAlso m_dtVUMeterValueChangeEvent_LastInvoked = #12:00:00 AM# Then
+            If Me.Visible AndAlso m_dtVUMeterValueChangeEvent_LastInvoked = Date.MinValue Then
                 'do nothing
             ElseIf (Now - m_dtVUMeterValueChangeEvent_LastInvoked).TotalMilliseconds <= 75 Then
                 Exit Sub

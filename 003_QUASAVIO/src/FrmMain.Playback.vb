@@ -132,7 +132,7 @@ Partial Public Class FrmMain
                         iForwardWholeNumberAmount = iCurrentPos - (Floor((iCurrentPos / 1000)) * 1000)
                         ' First the player rewinds by the sub-second remainder, then it steps
                         ' forward. For example, 12345 rewinds 345 to 12000, then moves forward by
-                        ' iSeconds * m_cMaxGainAllowed.
+                        ' iSeconds * 1000.
                         If iForwardWholeNumberAmount > 0 Then
                             ' Move the player position to the nearest whole number that is evenly divisible by 1000
                             If .SetForwardRewindGranularity(0, iForwardWholeNumberAmount) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed when rounding to whole number (MovePlayerForward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
@@ -142,7 +142,7 @@ Partial Public Class FrmMain
                         iRoundedPos = .GetCurrentPos()
 
                         ' Set the new granularity and seek the player to that position
-                        If .SetForwardRewindGranularity(0, iSeconds * m_cMaxGainAllowed) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed (MovePlayerBackward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
+                        If .SetForwardRewindGranularity(0, iSeconds * 1000) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed (MovePlayerBackward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
                         If .ForwardSound() <> enumErrorCodes.None Then Throw New Exception("Playback pos failed when rewinding (MovePlayerBackward / RewindSound) - " & GetLastAUDjStudioError)
 
 
@@ -164,7 +164,7 @@ Partial Public Class FrmMain
 
 
                         ' Add seconds to our current position
-                        iPosForward_New = iCurrentPos_Rounded + (iSeconds * m_cMaxGainAllowed)
+                        iPosForward_New = iCurrentPos_Rounded + (iSeconds * 1000)
 
                         ' Round our new position back down to the nearest whole number
                         iSubtractFromCurrentPos = iPosForward_New - (Math.Floor(iPosForward_New / 1000) * 1000)
@@ -203,8 +203,7 @@ Partial Public Class FrmMain
                         ' Round the current position down to the nearest whole number
                         iRewindAmount = iCurrentPos - (Math.Floor((iCurrentPos / 1000)) * 1000)
                         ' The DJ Studio branch rounds down before rewinding. For example, 12345
-                        ' first rewinds 345 to 12000, then rewinds by iSeconds *
-                        ' m_cMaxGainAllowed.
+                        ' first rewinds 345 to 12000, then rewinds by iSeconds * 1000.
                         If iRewindAmount > 0 Then
                             ' Move the player position to the nearest whole number that is evenly divisible by 1000
                             If .SetForwardRewindGranularity(0, iRewindAmount) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed when rounding to whole number (MovePlayerBackward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
@@ -213,7 +212,7 @@ Partial Public Class FrmMain
                         iRoundedPos = .GetCurrentPos()
 
                         ' Set the new granularity and seek the player to that position
-                        If .SetForwardRewindGranularity(0, iSeconds * m_cMaxGainAllowed) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed (MovePlayerBackward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
+                        If .SetForwardRewindGranularity(0, iSeconds * 1000) <> enumErrorCodes.None Then Throw New Exception("Playback pos failed (MovePlayerBackward / SetForwardRewindGranularity) - " & GetLastAUDjStudioError)
                         If .RewindSound() <> enumErrorCodes.None Then Throw New Exception("Playback pos failed when rewinding (MovePlayerBackward / RewindSound) - " & GetLastAUDjStudioError)
 
 
@@ -235,7 +234,7 @@ Partial Public Class FrmMain
 
 
                         ' Subtract seconds from our current position
-                        iPosBack_New = (iCurrentPos_Rounded - (iSeconds * m_cMaxGainAllowed))
+                        iPosBack_New = (iCurrentPos_Rounded - (iSeconds * 1000))
 
                         ' Round our new position back down to the nearest whole number
                         iSubtractFromCurrentPos = iPosBack_New - (Math.Floor(iPosBack_New / 1000) * 1000)
@@ -398,8 +397,8 @@ Partial Public Class FrmMain
                     ' section begins. FastForward is the position at which RefreshPlaybackPosition
                     ' jumps to the end section.
                     m_iPreviewPlaying_TotalDuration = AuDjStudio.GetSoundDuration()
-                    m_iPreviewPlaying_EndOfStart = (MySettings.PreviewStartSeconds * m_cMaxGainAllowed)
-                    m_iPreviewPlaying_StartOfEnd = m_iPreviewPlaying_TotalDuration - (MySettings.PreviewEndSeconds * m_cMaxGainAllowed)
+                    m_iPreviewPlaying_EndOfStart = (MySettings.PreviewStartSeconds * 1000)
+                    m_iPreviewPlaying_StartOfEnd = m_iPreviewPlaying_TotalDuration - (MySettings.PreviewEndSeconds * 1000)
 
                     ' If the EndOfStart and StartOfEnd overlap, set them back equal
                     If m_iPreviewPlaying_StartOfEnd < m_iPreviewPlaying_EndOfStart + 1 Then
@@ -407,7 +406,7 @@ Partial Public Class FrmMain
                         m_iPreviewPlaying_EndOfStart = m_iPreviewPlaying_TotalDuration
                     End If
 
-                    m_iPreviewPlaying_FastForward = m_iPreviewPlaying_EndOfStart + m_cMaxGainAllowed
+                    m_iPreviewPlaying_FastForward = m_iPreviewPlaying_EndOfStart + 1000
 
                     ' Only fade and preview when something is trimmed off the start or the end
                     If m_iPreviewPlaying_EndOfStart > 0 OrElse m_iPreviewPlaying_StartOfEnd < m_iPreviewPlaying_TotalDuration Then
@@ -421,14 +420,14 @@ Partial Public Class FrmMain
                             AuDjStudio.VolumeAutomation.PositionUnit = enumVolumeAutomationPosUnits.Milliseconds
                             AuDjStudio.VolumeAutomation.ScaleType = enumVolumeScales.Linear
 
-                            ' Volume stays at 100 until m_cMaxGainAllowed units before EndOfStart,
-                            ' falls to 0 at EndOfStart, and stays at 0 until StartOfEnd. It then
-                            ' rises back to 100 over the following m_cMaxGainAllowed units.
+                            ' Volume stays at 100 until 1000 ms before EndOfStart, falls to 0 at
+                            ' EndOfStart, and stays at 0 until StartOfEnd. It then rises back to 100
+                            ' over the following 1000 ms.
                             AuDjStudio.VolumeAutomation.PointAdd(0, "start", 0, 100, enumVolumeCurves.Logarithmic)
-                            If AuDjStudio.VolumeAutomation.PointAdd(0, "1", m_iPreviewPlaying_EndOfStart - m_cMaxGainAllowed, 100, enumVolumeCurves.ExponentialRapidFadeIn) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
+                            If AuDjStudio.VolumeAutomation.PointAdd(0, "1", m_iPreviewPlaying_EndOfStart - 1000, 100, enumVolumeCurves.ExponentialRapidFadeIn) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
                             If AuDjStudio.VolumeAutomation.PointAdd(0, "2", m_iPreviewPlaying_EndOfStart, 0, enumVolumeCurves.Logarithmic) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
                             If AuDjStudio.VolumeAutomation.PointAdd(0, "3", m_iPreviewPlaying_StartOfEnd, 0, enumVolumeCurves.ExponentialRapidFadeIn) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
-                            If AuDjStudio.VolumeAutomation.PointAdd(0, "4", m_iPreviewPlaying_StartOfEnd + m_cMaxGainAllowed, 100, enumVolumeCurves.Logarithmic) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
+                            If AuDjStudio.VolumeAutomation.PointAdd(0, "4", m_iPreviewPlaying_StartOfEnd + 1000, 100, enumVolumeCurves.Logarithmic) <> enumErrorCodes.None Then Throw New Exception("The sound could not be previewed - Volume Automation failed on .Reset " & GetLastAUDjStudioError)
                             QUASAVIO.Objects.SharedElements.Methods.LogToFile("Preview volume Automation was applied successfully")
                         End If
 

@@ -215,8 +215,8 @@ Partial Public Class FrmMain
             ' During SelectedTabChanging, SelectedTab is still the tab being left, so File Details
             ' edits are saved before another tab is shown.
             If TabControl_Main.SelectedTab IsNot Nothing Then
-                Select Case CStr(CType(TabControl_Main.SelectedTab.TabPage, Control).Name)
-                    Case CStr(Tab_FileDetails.Name)
+                Select Case TabControl_Main.SelectedTab.TabPage.Name
+                    Case Tab_FileDetails.Name
                         Recording_FileInfo.SaveChanges(m_oCurrentFileEditing_GridRow)
                 End Select
             End If
@@ -227,8 +227,8 @@ Partial Public Class FrmMain
     Private Sub TabControl_Main_SelectedTabChanged(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinTabControl.SelectedTabChangedEventArgs) Handles TabControl_Main.SelectedTabChanged
         Try
             If e.Tab IsNot Nothing Then
-                Select Case CStr(CType(e.Tab.TabPage, Control).Name)
-                    Case CStr(Tab_FileDetails.Name)
+                Select Case e.Tab.TabPage.Name
+                    Case Tab_FileDetails.Name
                         ' On File Details, playback goes to the editor only while the editing
                         ' panel is shown. Every other tab plays through the DJ player.
                         PlaybackTarget = CType(IIf(Panel_Editing.Visible, ePlaybackTarget.Editor_LoadedWaveform, ePlaybackTarget.DJStudio_LoadedSong), ePlaybackTarget)
@@ -340,10 +340,10 @@ Partial Public Class FrmMain
                 LogToFile("    Loading Sound into Editor - Finished")
                 LogToFile("    Loading Waveform")
                 ' The duration is read only for the error message below.
-                Dim iSecondsDur As Integer = .GetSoundDuration
+                Dim iDurationMs As Integer = .GetSoundDuration
                 SharedElements.Objects.AsyncEventStatus(Core.AsyncEditorEventItem.eEventType.AnalyzeWaveform).Started()
                 If .DisplayWaveformAnalyzer.AnalyzeFullSound() <> AudioSoundEditor.enumErrorCodes.AS_ERROR_SUCCESS Then
-                    Throw New Exception("Could not load a recording into the waveform editor (LoadWaveform_Threaded/AnalyzeFullSound) Duration: " & CStr(iSecondsDur) & " - " & GetLastAUEditorError(AuSoundEditor_Editing))
+                    Throw New Exception("Could not load a recording into the waveform editor (LoadWaveform_Threaded/AnalyzeFullSound) Duration: " & CStr(iDurationMs) & " - " & GetLastAUEditorError(AuSoundEditor_Editing))
                 End If
                 BlockforAsyncEventStatus(Core.AsyncEditorEventItem.eEventType.AnalyzeWaveform)
                 LogToFile("    Loading Waveform - Finished")

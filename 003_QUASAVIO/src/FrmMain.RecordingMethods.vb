@@ -43,11 +43,11 @@ Partial Public Class FrmMain
                ' Created once and reused by later stops. SynchronizingObject makes Elapsed run on
                ' the form's thread. It ticks every 100 ms.
                If m_oTimer_StopRecordingFadingOut Is Nothing Then
-                  Dim oPerSecondTimer As New Timers.Timer
-                  oPerSecondTimer.AutoReset = True
-                  oPerSecondTimer.Interval = 100
-                  oPerSecondTimer.SynchronizingObject = Me
-                  m_oTimer_StopRecordingFadingOut = oPerSecondTimer
+                  Dim oTimer As New Timers.Timer
+                  oTimer.AutoReset = True
+                  oTimer.Interval = 100
+                  oTimer.SynchronizingObject = Me
+                  m_oTimer_StopRecordingFadingOut = oTimer
                End If
 
                '  Start the timer
@@ -102,10 +102,9 @@ Partial Public Class FrmMain
 
             '  Ok set the length
             Dim oLength As TimeSpan = (Now - oNewTrack.Recorded)
-            Dim sLength As String = Trim(AURecorder.GetFormattedTime(oLength.TotalMilliseconds, True, False))
 
             '   Save the length of the finished track to the record
-            oNewTrack.Length = sLength
+            oNewTrack.Length = Trim(AURecorder.GetFormattedTime(oLength.TotalMilliseconds, True, False))
 
             '   ALWAYS remove the count down message if it was there
             Lbl_RecordingLength.Text = "00:00:00"
@@ -513,11 +512,11 @@ Partial Public Class FrmMain
 
       ' Created once and not started here.
       If m_oTimer_PlaybackInfo Is Nothing Then
-         Dim oPerSecondTimer As New Timers.Timer
-         oPerSecondTimer.AutoReset = True
-         oPerSecondTimer.Interval = 100
-         oPerSecondTimer.SynchronizingObject = Me
-         m_oTimer_PlaybackInfo = oPerSecondTimer
+         Dim oTimer As New Timers.Timer
+         oTimer.AutoReset = True
+         oTimer.Interval = 100
+         oTimer.SynchronizingObject = Me
+         m_oTimer_PlaybackInfo = oTimer
       End If
 
    End Sub

@@ -368,10 +368,8 @@ Partial Public Class FrmMain
             If AURecorder.GetInputDevicesCount > 0 Then
                 m_oDevices = GetSoundDevices()
 
-                Dim iSelectedDeviceID As Integer = MySettings.SelectedSoundCardDeviceID
-
                 'Find the matching list
-                Dim oItem As Objects.ComboCollection.ComboItem = m_oDevices.Find(iSelectedDeviceID)
+                Dim oItem As Objects.ComboCollection.ComboItem = m_oDevices.Find(MySettings.SelectedSoundCardDeviceID)
                 ' If the saved device ID is not in the list, the first device is used. This relies
                 ' on GetSoundDevices returning at least one entry when the recorder reports
                 ' devices.

@@ -271,8 +271,7 @@ Partial Public Class FrmMain
         Dim iCountAllInputSoundDevices As Int16 = AURecorder.GetInputDevicesCount
 
         For i = 0 To iCountAllInputSoundDevices - 1
-            Dim sDeviceDesc As String = AURecorder.GetInputDeviceDesc(i)
-            oTempColl.Add(New Objects.ComboCollection.ComboItem(CInt(i), sDeviceDesc))
+            oTempColl.Add(New Objects.ComboCollection.ComboItem(CInt(i), AURecorder.GetInputDeviceDesc(i)))
         Next
 
         Return oTempColl
@@ -286,7 +285,6 @@ Partial Public Class FrmMain
         ' Each item keeps its index in the device's full format list, so IDs can skip numbers
         ' where formats are filtered out.
         Dim iCountAllSupportedFormats As Int16 = AURecorder.GetSupportedRecordFormatsCount(SelectedDeviceID)
-        Dim sTempSampleRate As String
         Dim lSampleRate As Int64
         For i = 0 To iCountAllSupportedFormats - 1
             Dim sFormatDesc As String = AURecorder.GetSupportedRecordFormatDesc(SelectedDeviceID, i)
@@ -294,8 +292,7 @@ Partial Public Class FrmMain
             ' Convert.ToInt32 accepts surrounding white space, so a five-digit rate followed by a
             ' space parses. A description shorter than six characters, or a non-numeric start,
             ' throws.
-            sTempSampleRate = sFormatDesc.Substring(0, 6)
-            lSampleRate = Convert.ToInt32(sTempSampleRate)
+            lSampleRate = Convert.ToInt32(sFormatDesc.Substring(0, 6))
             ' Formats above 48000 Hz are not offered.
             If lSampleRate <= 48000 Then
                 oTempColl.Add(New Objects.ComboCollection.ComboItem(CInt(i), sFormatDesc))
@@ -312,8 +309,7 @@ Partial Public Class FrmMain
         Dim i As Int16
         Dim iCountAllInputChannels As Int16 = AURecorder.GetInputDeviceChannelsCount(SelectedDeviceID)
         For i = 0 To iCountAllInputChannels - 1
-            Dim sChannelDesc As String = AURecorder.GetInputDeviceChannelDesc(SelectedDeviceID, i)
-            oTempColl.Add(New Objects.ComboCollection.ComboItem(CInt(i), sChannelDesc))
+            oTempColl.Add(New Objects.ComboCollection.ComboItem(CInt(i), AURecorder.GetInputDeviceChannelDesc(SelectedDeviceID, i)))
         Next
 
 

@@ -24,10 +24,6 @@ Partial Public Class FrmMain
     ' Audio Form Info
 
     Private m_iAmplificationGain As Int32              ' Records the amplification level used for recording and previews, used in conjunction with GainDecibels
-    ''' <summary>
-    ''' Also serves as the milliseconds-per-second factor in the fade-out timer, since the value is
-    ''' 1000.
-    ''' </summary>
     Private Const m_cMaxGainAllowed As Int32 = 1000         ' The maximum gain allowed, otherwise its just going to be stuck screaming at max
 
     Private m_oUpdateLoadProgressDel As del_UpdateLoadProgress                    'The delegates used to update the main splash screen.
@@ -83,7 +79,7 @@ Partial Public Class FrmMain
 
 #Region "Loading Items threading"
 
-    Private m_sCurrentConversaionProgress As ProgressItem
+    Private m_oCurrentConversionProgress As ProgressItem
 
 #End Region
 

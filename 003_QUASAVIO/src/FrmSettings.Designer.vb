@@ -668,9 +668,9 @@ Partial Class FrmSettings
         Me.Tab_SilenceDetection.Controls.Add(Me.QuasavioLabel7)
         Me.Tab_SilenceDetection.Controls.Add(Me.QuasavioNumericTextbox3)
         Me.Tab_SilenceDetection.Controls.Add(Me.QuasavioLabel5)
-        InitializeComponentPart2()
-        InitializeComponentPart3()
-        InitializeComponentPart4()
-        InitializeComponentPart5()
+        InitializeTabsLayout()
+        InitializeFadingEncodingGainLayout()
+        InitializeDevicesSilenceAboutLayout()
+        InitializeSerialLayout()
     End Sub
 End Class

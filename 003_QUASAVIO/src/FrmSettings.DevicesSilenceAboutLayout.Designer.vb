@@ -5,7 +5,7 @@ Partial Class FrmSettings
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart4()
+    Private Sub InitializeDevicesSilenceAboutLayout()
         Dim appearance1 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim appearance2 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance
         Dim appearance3 As Infragistics.Win.Appearance = New Infragistics.Win.Appearance

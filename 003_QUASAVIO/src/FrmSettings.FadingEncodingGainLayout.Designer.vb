@@ -5,7 +5,7 @@ Partial Class FrmSettings
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart3()
+    Private Sub InitializeFadingEncodingGainLayout()
         Dim Appearance24 As New Infragistics.Win.Appearance
         Dim Appearance15 As New Infragistics.Win.Appearance
         Dim Appearance19 As New Infragistics.Win.Appearance

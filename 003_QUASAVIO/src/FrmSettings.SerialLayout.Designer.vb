@@ -5,7 +5,7 @@ Partial Class FrmSettings
     'It can be modified using the Windows Form Designer.  
     'Do not modify it using the code editor.
     <System.Diagnostics.DebuggerStepThrough()> _
-    Private Sub InitializeComponentPart5()
+    Private Sub InitializeSerialLayout()
         Dim resources As System.ComponentModel.ComponentResourceManager = New System.ComponentModel.ComponentResourceManager(GetType(FrmSettings))
         Me.Lbl_SerialNum.Location = New System.Drawing.Point(106, 48)
         Me.Lbl_SerialNum.Margin = New System.Windows.Forms.Padding(2, 3, 2, 3)

@@ -164,9 +164,9 @@ Partial Public Class FrmSettings
             If Cbo_RecordedItemsDelete_Action.DataSource Is Nothing Then
                 Dim oColl As ComboItemColl = Nothing
                 oColl = ComboItemColl.GetBlankColl
-                oColl.Add(New ComboItem(0, "Prompt"))
-                oColl.Add(New ComboItem(1, "Delete file from disk"))
-                oColl.Add(New ComboItem(2, "Remove item from list only"))
+                oColl.Add(New ComboItem(MySettings.SavedSettings.eRecordItemsDeletedAction.PromptForAnswer, "Prompt"))
+                oColl.Add(New ComboItem(MySettings.SavedSettings.eRecordItemsDeletedAction.DeleteFile, "Delete file from disk"))
+                oColl.Add(New ComboItem(MySettings.SavedSettings.eRecordItemsDeletedAction.RemoveFromList, "Remove item from list only"))
                 Cbo_RecordedItemsDelete_Action.DataSource = oColl
                 ' Re-read the bound value after the list is set so the combo selects the matching
                 ' item instead of staying blank.
@@ -321,9 +321,7 @@ Partial Public Class FrmSettings
 
     Private Sub Grid_OutputTypes_BeforeExitEditMode(ByVal sender As Object, ByVal e As Infragistics.Win.UltraWinGrid.BeforeExitEditModeEventArgs) Handles Grid_OutputTypes.BeforeExitEditMode
         Try
-            Dim oCol As UltraGridColumn = Grid_OutputTypes.ActiveCell.Column
-
-            Select Case UCase(oCol.Key)
+            Select Case UCase(Grid_OutputTypes.ActiveCell.Column.Key)
                 Case "FREQUENCY", "CHANNEL", "BITSPERSAMPLE"
                     'Stop from accepting change to non-available values
                     Grid_OutputTypes.ActiveCell.ValueList = Nothing
